@@ -1,0 +1,69 @@
+Imports SellaVia.Language
+Imports BRA._HelpFunctions
+Partial Class frmInput
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnBack_Load As System.Windows.Forms.Button
+    Friend WithEvents btnContinue_Load As System.Windows.Forms.Button
+    Friend WithEvents GBoxLoad As System.Windows.Forms.GroupBox
+    Friend WithEvents GBoxWind As System.Windows.Forms.GroupBox
+    Friend WithEvents GBoxGeo As System.Windows.Forms.GroupBox
+    Friend WithEvents PanelWind_DIN As System.Windows.Forms.Panel
+    Friend WithEvents lblWindDIN_Area As System.Windows.Forms.Label
+    Friend WithEvents lblWindDIN_h As System.Windows.Forms.Label
+    Friend WithEvents cbWindDIN_Area As System.Windows.Forms.ComboBox
+    Friend WithEvents cbWindDIN_h As System.Windows.Forms.ComboBox
+    Friend WithEvents PanelWind_SIA As System.Windows.Forms.Panel
+    Friend WithEvents lblBasis As System.Windows.Forms.Label
+    Friend WithEvents lblWindSIA_cpS As System.Windows.Forms.Label
+    Friend WithEvents lblWindSIA_cpP As System.Windows.Forms.Label
+    Friend WithEvents lblWindSIA_h As System.Windows.Forms.Label
+    Friend WithEvents lblWindSIA_Category As System.Windows.Forms.Label
+    Friend WithEvents lblWindSIA_qp0 As System.Windows.Forms.Label
+    Friend WithEvents cbWindSIA_Cat As System.Windows.Forms.ComboBox
+    Friend WithEvents neWindSIA_qp0 As SellaVia.Windows.NumEdit
+    Friend WithEvents neWindSIA_cpS As SellaVia.Windows.NumEdit
+    Friend WithEvents neWindSIA_cpP As SellaVia.Windows.NumEdit
+    Friend WithEvents GBoxBRA As System.Windows.Forms.GroupBox
+    Friend WithEvents cbBRA As System.Windows.Forms.ComboBox
+    Friend WithEvents lblBRA As System.Windows.Forms.Label
+    Friend WithEvents lblType As System.Windows.Forms.Label
+    Friend WithEvents cbType As System.Windows.Forms.ComboBox
+    Friend WithEvents cbCastIntoConcrete As System.Windows.Forms.CheckBox
+    Friend WithEvents GBoxLCombi As System.Windows.Forms.GroupBox
+    Friend WithEvents neWindSIA_z As SellaVia.Windows.NumEdit
+    Friend WithEvents cbLengthType As System.Windows.Forms.ComboBox
+    Friend WithEvents lblLengthType As System.Windows.Forms.Label
+    Friend WithEvents lbl_BRALength As System.Windows.Forms.Label
+    Friend WithEvents nSpecialLength As SellaVia.Windows.NumEdit
+    Friend WithEvents cbImplementation As System.Windows.Forms.ComboBox
+    Friend WithEvents lblImplementation As System.Windows.Forms.Label
+    Friend WithEvents lblHLoadAndWind As System.Windows.Forms.Label
+    Friend WithEvents cbHLoadAndWind As System.Windows.Forms.ComboBox
+    Friend WithEvents lblWindSuction As System.Windows.Forms.Label
+    Friend WithEvents lblWindPressure As System.Windows.Forms.Label
+    Friend WithEvents cbWindInput As System.Windows.Forms.ComboBox
+    Friend WithEvents lblWindInput As System.Windows.Forms.Label
+    Friend WithEvents PanelWind_Direct As System.Windows.Forms.Panel
+    Friend WithEvents neWs As SellaVia.Windows.NumEdit
+    Friend WithEvents neWd As SellaVia.Windows.NumEdit
+    Friend WithEvents neLSpan As SellaVia.Windows.NumEdit
+    Friend WithEvents lblLSpan As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ContextMenuLoadPosition As System.Windows.Forms.ContextMenu
+    Friend WithEvents mnuHorizontal As System.Windows.Forms.MenuItem
+    Friend WithEvents mnuVertikal As System.Windows.Forms.MenuItem
+    Friend WithEvents lblConcretecover As System.Windows.Forms.Label
+    Friend WithEvents lblReinforcementBar As System.Windows.Forms.Label
+    Friend WithEvents cbBlume As System.Windows.Forms.ComboBox
+    Friend WithEvents lblBlume As System.Windows.Forms.Label
+    Friend WithEvents cbHolm As System.Windows.Forms.ComboBox
+    Friend WithEvents lblHolm As System.Windows.Forms.Label
+    Friend WithEvents lblLineLoadsPre As System.Windows.Forms.Label
+    Friend WithEvents DataGridLineLoads As System.Windows.Forms.DataGridView
+    Friend WithEvents neCnom As SellaVia.Windows.NumEdit
+    Friend WithEvents Line3D4 As SellaVia.Windows.Line3D
+    Friend WithEvents cbReinforcement As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GBoxTemperature As System.Windows.Forms.GroupBox
+End Class

@@ -1,0 +1,17 @@
+using System.Windows;
+using System.Windows.Media.Animation;
+using System.Windows.Controls;
+
+namespace SellaVia.SoftReg.Auto
+{
+    public partial class RequestviaEMailTabControl : UserControl
+    {
+        /// <summary>
+        /// Code-behind only loads the XAML; this control adds no logic.
+        /// </summary>
+        public RequestviaEMailTabControl()
+        {
+            this.InitializeComponent();
+        }
+    }
+}

@@ -1,0 +1,82 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Lists candidate language folder names below the folder of the executing assembly.
+''' </summary>
+Public Class FindLanguage
+
+
+#Region " Declaration "
+
+  Private _Result As List(Of String)
+
+#End Region
+
+#Region " CTOR "
+
+  Public Sub New()
+
+    _Result = New List(Of String)
+    _Result.Clear()
+
+    Dim strExeFilePath As String = Assembly.GetExecutingAssembly().Location
+    Dim strWorkPath As String = New FileInfo(strExeFilePath).DirectoryName
+
+    _Result = GetAllFiles(strWorkPath)
+
+  End Sub
+
+#End Region
+
+#Region " Functions and Subs "
+
+  ''' <summary>
+  ''' Walks all subfolders depth-first with an explicit stack. The match tests the full path, so
+  ''' "...\de-DE" yields "de-DE". Subfolders below a matching folder also match, and so does every
+  ''' folder when the base path contains "-". A folder that cannot be read throws out of the
+  ''' constructor.
+  ''' </summary>
+  Private Function GetAllFiles(path As String) As List(Of String)
+
+    Dim result As List(Of String) = New List(Of String)
+    Dim stack = New Stack(Of String)()
+    '
+    stack.Push(path)
+    '
+
+    While stack.Any()
+
+      Dim dir As String = stack.Pop()
+
+      For Each d As String In Directory.GetDirectories(dir)
+
+        If d.Contains("-") Or d.Contains("\ru") Or d.Contains("\es") Then
+
+          result.Add(d.Substring(d.LastIndexOf("\") + 1))
+
+        End If
+
+        stack.Push(d)
+
+      Next
+
+    End While
+    '
+    Return result
+
+  End Function
+
+#End Region
+
+#Region " Properties "
+
+  Public ReadOnly Property Result As List(Of String)
+    Get
+      Return _Result
+    End Get
+  End Property
+
+#End Region
+
+End Class
