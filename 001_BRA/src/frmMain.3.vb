@@ -2,7 +2,6 @@
 
 Imports System.io
 Imports SellaVia
-Imports SellaVia.Language.Obj
 Imports SellaVia.Data
 Imports System.Linq
 Imports SellaVia.Contact
@@ -19,7 +18,6 @@ Partial Public Class frmMain
 
 		Me.Cursor = Cursors.WaitCursor
 		Me.ToolStripMain.Renderer = New CustomToolStripRenderer()
-		Me.Init_Msg()
 
 		' --- Init Language ------------------------------------
 		Language.Obj.Init(Application.StartupPath & "\Language\", "Language-BRA")
@@ -36,7 +34,6 @@ Partial Public Class frmMain
 
 		' --- Init Pages -----------------------------------------------------------------------------------------------------
 		_PageResult = New PageResult
-		PageResult.Obj.Options.SetGeoName(2)
 
 
 		Dim frmSplash As New frmSplash

@@ -27,6 +27,7 @@ Partial Public Class frmMain
         Free
         Dock
         Hide
+        Max
     End Enum
 
 #Region "Controls"

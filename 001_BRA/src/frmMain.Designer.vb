@@ -502,7 +502,7 @@ Partial Class frmMain
         '
         'HelpToolStripMenuItem
         '
-        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContentsToolStripMenuItem, Me.ContactToolStripMenuItem, Me.EMailToolStripMenuItem, Me.WebToolStripMenuItem, Me.toolStripSeparator8, Me.AboutToolStripMenuItem})
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ContentsToolStripMenuItem, Me.ContactToolStripMenuItem, Me.EMailToolStripMenuItem, Me.WebToolStripMenuItem, Me.toolStripSeparator8, Me.AboutToolStripMenuItem, Me.ToolStripSeparator7, Me.BRALogToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(24, 20)
         Me.HelpToolStripMenuItem.Text = "?"
