@@ -29,16 +29,16 @@ Public Class HelpFunction
     End Function
 
     Public Shared Sub DockWinInControl(wForm As System.Windows.Forms.Form, Cont As System.Windows.Forms.Control)
-        wForm.FormBorderStyle = Windows.Forms.FormBorderStyle.None
+        wForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         ' TopLevel must be False before the form can be added to a control's Controls.
         wForm.TopLevel = False
-        wForm.Dock = Windows.Forms.DockStyle.Fill
+        wForm.Dock = System.Windows.Forms.DockStyle.Fill
         Cont.Controls.Add(wForm)
     End Sub
 
     Public Shared Sub DockWinOutControl(wForm As System.Windows.Forms.Form, Cont As System.Windows.Forms.Control)
         Cont.Controls.Remove(wForm)
-        wForm.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
+        wForm.FormBorderStyle = System.Windows.Forms.FormBorderStyle.Sizable
         wForm.TopLevel = True
     End Sub
 

@@ -48,7 +48,7 @@ Public Class PageFrame
     Private _ColorMatrix As New ColorMatrix()
     Private _useResources As Boolean = True
 
-    Private _neutralCultur As New Globalization.CultureInfo("")
+    Private _neutralCultur As New System.Globalization.CultureInfo("")
 
 #Region "Wasserzeichen"
     Private _WaterMarkFontSize As Single = 20
@@ -417,7 +417,12 @@ Public Class PageFrame
         _ClientBounds.Y = r.Top + _Header_Height + _Offset_TopBottom
         _ClientBounds.Width = r.Width - 2 * _Offset_LeftRight
         _ClientBounds.Height = r.Height - _Header_Height - _Footer_Height - 2 * _Offset_TopBottom
-        g = _Printer.PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+        Try
+            g = _Printer.PrintDocument.PrinterSettings.CreateMeasurementGraphics()
+        Catch ex As NotImplementedException
+            ' Mono has no printer measurement graphics; the screen measures the row height.
+            g = Graphics.FromHwnd(IntPtr.Zero)
+        End Try
         g.PageUnit = GraphicsUnit.Millimeter
         g.PageScale = 1
         ' The row height is the printer's measured height of one line in millimetres, so rows
