@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports JetOleDb
 ''' <summary>
 ''' Loads four article-number tables from a local database and resolves a part marking to an article
 ''' number.

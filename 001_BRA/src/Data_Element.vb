@@ -20,6 +20,9 @@ Public Class Data_Element
     ÖNORM
     NF
     SIA
+    EC3
+    ChinaGB50017
+    BulgariaNAD
   End Enum
 #End Region
 

@@ -166,7 +166,7 @@ Public Class GraphicCUT
                 OffsetX = _DataElement.BRA.Length / 10.0
             End If
             ' Example: te = 200 gives 20, and aB = 5 makes slabthick 25.
-            slabthick += _DataElement.GeoValue.aB
+            slabthick += CType(_DataElement.GeoValue, IGeoValue).aB
 
             ' Example: Length = 400 gives OffsetX = 40, so edgeRight = 40 - 25 + 50 = 65.
             edgeRight = OffsetX - slabthick + 50.0
@@ -899,7 +899,7 @@ Public Class GraphicCUT
             startIndexDL += 1
             dlcut = CType(Collection.Item(startIndexDL), vp_Dimensional_Line)
             ' hh is drawn upward from the anchor's top edge.
-            dlcut.SetValue(pX, _BRA.Element.Bounds.Y, pX, _BRA.Element.Bounds.Y + _DataElement.GeoValue.hh, "hh")
+            dlcut.SetValue(pX, _BRA.Element.Bounds.Y, pX, _BRA.Element.Bounds.Y + CType(_DataElement.GeoValue, IGeoValue).hh, "hh")
             dlcut.AddClickList("DL_hh")
             dlcut.Visible = True
 
@@ -1813,7 +1813,7 @@ Public Class GraphicCUT
             DL.TextPortrayal = vp_Viewport.eTextPortrayal.vp_Rotate_NoChange
             DL.SetValue(_Slab.Bounds.X, _
                        _Slab.Bounds.Y + _Slab.Bounds.Height, _
-                       _Slab.Bounds.X, _BRA.Element.Point(1).Y, "Dh*", vp_DimensionalObject.DL_TextAlign.BottomCenter)
+                       _Slab.Bounds.X, _BRA.Element.Point(1).Y, "Dh*", vp_DimensionalObject.DL_TextAlign.eDLText_Center)
             DL.TextPortrayal = tp
             ' As in the overview, Dh is shown only when the anchor is not cast into concrete.
             DL.Visible = Not _DataElement.BRA.CastIntoConcrete

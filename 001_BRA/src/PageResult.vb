@@ -556,7 +556,7 @@ Public Class PageResult
                     .OutTextRow(g, String.Format("{0} - {1}", _Caption(0), "SIA"))
             End Select
 
-            .OutTextRow(g, _Caption(1) & " BRA, Version " & Version)
+            .OutTextRow(g, _Caption(1) & " BRA, Version " & [Global].Version)
             .OutTextRow(False)
 
             .OutTextRow(g, _txt(0) & Daten.PosBem)
@@ -829,7 +829,7 @@ Public Class PageResult
         With _PageFrame
 
             .OutTextRow(g, _Caption(0))
-            .OutTextRow(g, _Caption(1) & " BRA, Version " & Version)
+            .OutTextRow(g, _Caption(1) & " BRA, Version " & [Global].Version)
             .OutTextRow(False)
             .OutTextRowf(g, String.Format("</UNL/{0}/>", _txtPartsList(0)))
             .OutTextRow(False)

@@ -3,6 +3,7 @@ Imports System.Windows
 Imports System.Windows.Controls
 Imports SellaVia
 Imports SellaVia.Language
+Imports Windows = System.Windows
 Imports System.IO
 Imports WindDIN_EN_1991_1_4_NA.WindOnVerticalWall
 

@@ -31,12 +31,9 @@ Partial Public Class frmInput
     ''' reflected here.
     ''' </summary>
     Private _NumberDecimalSeparator As Char = CChar(System.Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator)
-    Private _Language As SellaVia.Language = SellaVia.Language.Obj
     Private _DataElement As New Data_Element
     Private OK As Boolean = False
     Private _MLine_Outstand As Integer = 5
-    Private _BRA As BRAData = BRAData.Obj
-    Private _BRAPlus As BRAPlus = BRAPlus.Obj
 
 
 #End Region
@@ -86,7 +83,7 @@ Partial Public Class frmInput
     ''' Starts as Nothing, so it raises no events until a control is assigned. Any Handles clause
     ''' follows each reassignment.
     ''' </summary>
-    Private WithEvents _ViewClickNumEdit As Windows.Forms.Control = Nothing
+    Private WithEvents _ViewClickNumEdit As SellaVia.Windows.NumEdit = Nothing
 
 #End Region
 
@@ -95,7 +92,7 @@ Partial Public Class frmInput
     ''' <summary>
     ''' Same as above: no events while Nothing, and handlers follow each reassignment.
     ''' </summary>
-    Private WithEvents _LineLoadEdit As Windows.Forms.Control = Nothing
+    Private WithEvents _LineLoadEdit As LineLoad = Nothing
 
 #End Region
 

@@ -13,16 +13,16 @@ Partial Public Class frmInput
 
 #Region "Declarations"
 
-    Private WithEvents _Language As SellaVia.Language
+    Private WithEvents _Language As SellaVia.Language = SellaVia.Language.Obj
     Private WithEvents _Calculation As CalBRA
     Private WithEvents _ViewClickEdit As ViewGraphic.IViewClickEdit
-    Private WithEvents _BRA As BRAData
-    Private WithEvents _BRAPlus As BRAPlus
+    Private WithEvents _BRA As BRAData = BRAData.Obj
+    Private WithEvents _BRAPlus As BRAPlus = BRAPlus.Obj
     REM ===============================================
     REM Dimensions
     REM ===============================================
 
-    Public Property ViewClickEdit() As ViewGraphic.IViewClickEdit Implements IViewClickHandle.ViewClickEdit
+    Public Property ViewClickEdit() As ViewGraphic.IViewClickEdit
         Set(ByVal value As ViewGraphic.IViewClickEdit)
             _ViewClickEdit = value
         End Set
@@ -31,8 +31,7 @@ Partial Public Class frmInput
         End Get
     End Property
 
-    Public Property frmSkizze As frmSkizze _
-   Implements IViewClickHandle.frmSkizze
+    Public Property frmSkizze As frmSkizze
         Get
             Return _frmSkizze
         End Get
@@ -41,8 +40,7 @@ Partial Public Class frmInput
         End Set
     End Property
 
-    Public Property frmResult As frmResult _
-       Implements IViewClickHandle.frmResult
+    Public Property frmResult As frmResult
         Get
             Return _frmResult
         End Get

@@ -667,7 +667,6 @@ Partial Public Class frmInput
         ' Automatic columns are turned off before binding, so only the four columns defined below
         ' are shown.
         DataGridLineLoads.AutoGenerateColumns = False
-        DataGridLineLoads.DataSource = _DataElement.LineLoads
 
         Dim DataColComment As New DataGridViewTextBoxColumn
         DataColComment.DataPropertyName = "Comment"
@@ -703,6 +702,9 @@ Partial Public Class frmInput
         Bl_V2.Comment = "V2:Zusatzlast"
         Bl_V2.Direction = LoadDirection.Vertical
         _DataElement.LineLoads.Add(Bl_V2)
+        ' Bound after all five loads are in: the list raises no change events, so rows added later
+        ' would not reach the grid (SetLanguage writes rows 0 to 4).
+        DataGridLineLoads.DataSource = _DataElement.LineLoads
 
         ' The three wind panels share one position, and only one is made visible at a time.
         PanelWind_SIA.Location = PanelWind_DIN.Location
@@ -745,7 +747,7 @@ Partial Public Class frmInput
         ' used as the index when values are restored.
         cbBRA.Items.Add("auto")
         Select Case BRAData.Obj.TypeDesignExamination
-            Case eTypeDesignExamination.BRA_2010
+            Case eTypeDesignExamination.BRA_2005
                 For i As Integer = 1 To 8
                     cbBRA.Items.Add("BRA " & i.ToString)
                 Next

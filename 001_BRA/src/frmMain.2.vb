@@ -1,3 +1,4 @@
+Imports System
 Imports SellaVia
 Imports SellaVia.Data
 Imports SellaVia.Windows

@@ -1,5 +1,6 @@
 #Region "Imports"
 
+Imports System
 Imports System.io
 Imports SellaVia
 Imports SellaVia.Data

@@ -265,10 +265,10 @@ Public Class [Global]
 
 
     ''' <summary>
-    ''' Taken from the first AssemblyDescription attribute of the entry assembly. Without that
+    ''' Taken from the first AssemblyDescription attribute of the program's assembly. Without that
     ''' attribute, indexing (0) fails when the class initialises.
     ''' </summary>
-    Public Shared Version As String = CType(System.Reflection.Assembly.GetEntryAssembly().GetCustomAttributes(GetType(System.Reflection.AssemblyDescriptionAttribute), False)(0), System.Reflection.AssemblyDescriptionAttribute).Description
+    Public Shared Version As String = CType(System.Reflection.Assembly.GetExecutingAssembly().GetCustomAttributes(GetType(System.Reflection.AssemblyDescriptionAttribute), False)(0), System.Reflection.AssemblyDescriptionAttribute).Description
 
 
     ''' <summary>

@@ -19,7 +19,7 @@ Public Class frmSplash
     ''' </summary>
     Private _IsCanceled As Boolean = True
     Private _LimitRemainingDays As Integer = 30
-    Private _IP_AdressDalnonoWebsite As String = "203.0.113.10"
+    Private _IP_AdressDalnonoWebsite As String = My.Settings.PingAddress
     Private _isOnline As Boolean
 
 #Region " Windows Form Designer generated code "

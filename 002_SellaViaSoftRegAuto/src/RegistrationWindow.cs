@@ -22,6 +22,8 @@ namespace SellaVia.SoftReg.Auto
             viewModel.OkStart += (s, e) => this.DialogResult = true;
             viewModel.Canceling += (s, e) => this.DialogResult = false;
             this.RegistrationControl.DataContext = viewModel;
+            // As in the control's own constructor, the registration starts once the window is loaded.
+            this.Loaded += (s, e) => viewModel.AutomaticRegistration();
         }
     }
 }

@@ -141,7 +141,7 @@ Public Class Logging
     ''' <param name="_Message">The logentry Message</param>
     ''' <param name="Art">The logentry type</param>
     ''' <remarks></remarks>
-    Public Sub WriteLogEntry(_Message As String, Art As LogEntryType, Optional ExceptionText As String = "")
+    Public Sub WriteLogEntry(_Message As String, Optional Art As LogEntryType = LogEntryType.Info_, Optional ExceptionText As String = "")
         Dim Entrytype As String = String.Empty
         ' Callers pass plain integers that follow the enum order, 0 Info to 4 Exception; any other
         ' value leaves the tag empty.

@@ -1327,8 +1327,8 @@ Partial Public Class frmRegistration
     Dim verify As New Verify(Me._SoftReg)
     'Call form to verify if AuthoristationCode ist correct.
     'If correct _SoftReg.Answerkey is set and _SoftReg.check = true - > then data will stored in ...dat file
-    If verify.i(Me.AuthorisationCode) Then
-      ' Answerkey is set and saved only after verify.i accepts the code. A failed save is only
+    If verify.CheckAnswerKey(Me.AuthorisationCode) Then
+      ' Answerkey is set and saved only after CheckAnswerKey accepts the code. A failed save is only
       ' logged, and the method still returns True.
       Me._SoftReg.Answerkey = Me.AuthorisationCode
       Try

@@ -16,11 +16,8 @@ using System.Text.RegularExpressions;
 using System.Windows;
 using System.Windows.Media.Imaging;
 using System.Windows.Controls;
-using ElementTemplateData;
-using SellaVia.Data.WPF.Data.Pattern.Gerber;
 using SellaVia.WPF.Controlls;
 using SellaVia.WPF.Controlls.TreeListView;
-using ElementTemplateEvents;
 
 namespace SellaVia.Data.WPF
 {

@@ -26,6 +26,7 @@ Public MustInherit Class vp_DimensionalObject
 		eDLText_Left = 2
 		eDLText_Center = 6
 		eDLText_Right = 0
+		BottomCenter = 8
 	End Enum
 
 	Public Enum DL_Typ
@@ -254,7 +255,7 @@ Public Class vp_Dimensional_Line
 			Case DL_TextAlign.eDLText_Left
 				_DLText.HorizontalAlignment = StringAlignment.Far
 				SX(13).X = SX(1).X
-			Case DL_TextAlign.eDLText_Center
+			Case DL_TextAlign.eDLText_Center, DL_TextAlign.BottomCenter
 				_DLText.HorizontalAlignment = StringAlignment.Center
 			Case DL_TextAlign.eDLText_Right
 				_DLText.HorizontalAlignment = StringAlignment.Near

@@ -109,7 +109,7 @@ Public Class vp_Arrow
     ''' Always shows Text, never the numbers, and stays visible. txtamStart puts the label at
     ''' the head end instead of the tail.
     ''' </summary>
-    Public Sub SetValueWithText(ByVal AX As Double, ByVal AY As Double, ByVal Lenght As Double, ByVal Angle As Double, ByVal Text As String, ByVal Number1 As Double, ByVal Number2 As Double, ByVal txtamStart As Boolean)
+    Public Sub SetValueWithText(ByVal AX As Double, ByVal AY As Double, ByVal Lenght As Double, ByVal Angle As Double, ByVal Text As String, ByVal Number1 As Double, ByVal Number2 As Double, Optional ByVal txtamStart As Boolean = False)
 
         Dim MLenght As Double = Math.Abs(Lenght)
         Dim ls As Double = MLenght / 10

@@ -18,6 +18,9 @@ Public Class vp_Viewport
     Public Enum eTextPortrayal
         Text = 1
         Number = 2
+        OwnFont = 3
+        PrintFriendly = 4
+        vp_Rotate_NoChange = 5
     End Enum
 
     Public Enum eRepresentation
@@ -30,6 +33,7 @@ Public Class vp_Viewport
         e_CM = 1
         e_M = 2
         e_Scale = 3 'Die Anzeige auf dem Drucker sonst in "m"
+        mm = e_MM
     End Enum
 
     Public Enum eForceMeasure
