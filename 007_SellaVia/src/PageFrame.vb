@@ -417,12 +417,7 @@ Public Class PageFrame
         _ClientBounds.Y = r.Top + _Header_Height + _Offset_TopBottom
         _ClientBounds.Width = r.Width - 2 * _Offset_LeftRight
         _ClientBounds.Height = r.Height - _Header_Height - _Footer_Height - 2 * _Offset_TopBottom
-        Try
-            g = _Printer.PrintDocument.PrinterSettings.CreateMeasurementGraphics()
-        Catch ex As NotImplementedException
-            ' Mono has no printer measurement graphics; the screen measures the row height.
-            g = Graphics.FromHwnd(IntPtr.Zero)
-        End Try
+        g = CreateMeasurementGraphics(_Printer.PrintDocument.PrinterSettings)
         g.PageUnit = GraphicsUnit.Millimeter
         g.PageScale = 1
         ' The row height is the printer's measured height of one line in millimetres, so rows

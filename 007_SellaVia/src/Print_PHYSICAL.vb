@@ -87,7 +87,7 @@ Public Class Print_PHYSICAL
             m_PrintDocument = PrintDoc
             Dim g As Graphics
             Dim hDeviceContext As IntPtr
-            g = PrintDoc.PrinterSettings.CreateMeasurementGraphics()            ' Graphik Device für die Kalkulation 
+            g = CreateMeasurementGraphics(PrintDoc.PrinterSettings)            ' Graphik Device für die Kalkulation 
             hDeviceContext = g.GetHdc()
 
             ' Margins holds Integers, so fractional millimetres are rounded here. Later calls
@@ -151,7 +151,7 @@ Public Class Print_PHYSICAL
         Try
             Dim g As Graphics
             m_PrintDocument = PrintDoc
-            g = PrintDoc.PrinterSettings.CreateMeasurementGraphics()            ' Graphik Device für die Kalkulation 
+            g = CreateMeasurementGraphics(PrintDoc.PrinterSettings)            ' Graphik Device für die Kalkulation 
 
             m_Margins.Left = Left
             m_Margins.Right = Right
@@ -196,7 +196,5 @@ Public Class Print_PHYSICAL
         g.RotateTransform(270.0F)
         g.TranslateTransform(X, 0)
     End Sub
-    Private Declare Function GetDeviceCaps Lib "gdi32" (ByVal hdc As IntPtr, _
-                    ByVal nIndex As Integer) As Integer
 
 End Class
