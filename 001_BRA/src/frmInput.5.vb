@@ -445,7 +445,7 @@ Partial Public Class frmInput
             cbHolm.Items.Clear()
 
             Select Case _DataElement.Norm
-                Case Data_Element.eNorm.DIN
+                Case Data_Element.eNorm.DIN, Data_Element.eNorm.SIA
                     lblHolm.Text = T.GetString("lblHolmDE")
                     cbHolm.Items.Add(T.GetString("cbHolmLast_1"))
                     cbHolm.Items.Add(T.GetString("cbHolmLast_2"))

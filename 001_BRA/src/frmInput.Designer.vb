@@ -104,8 +104,8 @@ Partial Class frmInput
         Me.TextPosBem = Place(Of SellaVia.Windows.NumEdit)(Me.TabPage1, "TextPosBem", 120, 32, 220)
         Me.lblCount = Place(Of Label)(Me.TabPage1, "lblCount", 8, 58, 110)
         Me.Anz_NumEdit = Place(Of SellaVia.Windows.NumEdit)(Me.TabPage1, "Anz_NumEdit", 120, 56, 50)
-        Me.lblUnit = Place(Of Label)(Me.TabPage1, "lblUnit", 175, 58, 70)
-        Me.btnPosInsert = Place(Of Button)(Me.TabPage1, "btnPosInsert", 250, 54, 90, 24)
+        Me.lblUnit = Place(Of Label)(Me.TabPage1, "lblUnit", 175, 58, 170)
+        Me.btnPosInsert = Place(Of Button)(Me.TabPage1, "btnPosInsert", 230, 6, 110, 24)
         Me.Line3D1 = Place(Of SellaVia.Windows.Line3D)(Me.TabPage1, "Line3D1", 8, 84, 340, 4)
         Me.Norm_ImageCombo = Place(Of ImageCombo)(Me.TabPage1, "Norm_ImageCombo", 8, 92, 240)
         Me.Norm_ImageCombo.ImageList = Me.ImageList_Norm

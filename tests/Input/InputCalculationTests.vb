@@ -1,0 +1,107 @@
+Imports System.Windows.Forms
+Imports SellaVia
+Imports Xunit
+
+''' <summary>
+''' A position entered in frmInput and calculated with its Calculate button, read back from
+''' CalBRA and the result, message and internal-force windows.
+''' </summary>
+<Collection("BRA session")>
+Public Class InputCalculationTests
+    Private ReadOnly s As BraSession
+
+    Public Sub New(session As BraSession)
+        s = session
+    End Sub
+
+    ''' <summary>Shared part of the DIN and SIA jobs: selected type, marking and utilisation in frmResult.</summary>
+    Private Sub AssertResultShown()
+        Assert.True(s.Calculation.Ok, String.Join("; ", s.Calculation.msgList.Errors.Cast(Of MessageID).Select(Function(m) m.Text)))
+        Dim t As Integer = CInt(s.Calculation.SelectedBRA)
+        Assert.InRange(t, CInt(Data_BRA.eBRA.BRA_1), CInt(Data_BRA.eBRA.BRA_8))
+        Dim marking As String = s.Input.LocalData.BRA.Marking
+        Assert.StartsWith(String.Format("BRA N - {0} - ", t), marking)
+        Assert.True(s.Find(Of Panel)(s.Result, "PanelResult").Visible)
+        Assert.Equal(marking, s.Find(Of Label)(s.Result, "lblSelectedBRA").Text)
+        Assert.InRange(s.Calculation.MaxSR, 0.0, 1.0)
+        Assert.Equal(String.Format("= {0} < {1}", s.Calculation.MaxSR.ToString("0.00"), (1).ToString("0.0")),
+                     s.Find(Of Label)(s.Result, "lbl_SR").Text)
+    End Sub
+
+    <Fact>
+    Public Sub Din_GeoCase1_WithDimensionsAndLoads_SelectsTypeAndShowsResult()
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Enter("neL", 400)
+        s.Enter("neLleft", 40)
+        s.Enter("neLright", 40)
+        s.Choose("cbHolm", 1)   ' 1.0 kN/m handrail load
+        s.Calculate()
+        AssertResultShown()
+        Assert.Equal(Data_Element.eNorm.DIN, s.Calculation.DataElement.Norm)
+    End Sub
+
+    <Fact>
+    Public Sub Sia_GeoCase1_WithDimensionsAndLoads_SelectsTypeAndShowsResult()
+        s.NewPosition(Data_Element.eNorm.SIA)
+        s.Enter("neL", 400)
+        s.Enter("neLleft", 40)
+        s.Enter("neLright", 40)
+        s.Choose("cbWindInput", 0)      ' wind after SIA 261 from the SIA panel
+        s.Calculate()
+        AssertResultShown()
+        Assert.IsType(Of WindSIA)(s.Calculation.Wind)
+    End Sub
+
+    <Fact>
+    Public Sub Din_WindFromTable_EdgeAreaUpTo20m_GivesLoadCasesOfTheTable()
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Choose("cbWindInput", 0)      ' wind after the norm, not direct input
+        s.Choose("cbWindDIN_Area", 1)   ' edge
+        s.Choose("cbWindDIN_h", 1)      ' up to 20 m: q = 0.8
+        s.Calculate()
+        Assert.IsType(Of WindDIN)(s.Calculation.Wind)
+        Assert.Equal(0.8, s.Calculation.Wind.wd, 9)
+        Assert.Equal(-1.6, s.Calculation.Wind.ws, 9)
+        ' Load cases L2/L3 (index 1/2) are wd and ws on the section height: their ratio is the table's.
+        Dim b As Bearing = s.Calculation.Bearing(0)
+        Assert.NotEqual(0.0, b.LoadCase(1).N)
+        Assert.Equal(-2.0, b.LoadCase(2).N / b.LoadCase(1).N, 9)
+    End Sub
+
+    <Fact>
+    Public Sub SpansLongerThanTheBalcony_AreRejectedWithTheCodesMessage()
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Enter("neL", 300)
+        s.Enter("neLleft", 200)
+        s.Enter("neLright", 200)  ' span 300 - 200 - 200 < 0
+        s.Calculate()
+        Assert.False(s.Calculation.Ok)
+        Language.Obj.Load("Calculation")
+        Dim expected As String = Language.Obj.GetString("msgText_1")
+        Language.Obj.Clear()
+        Assert.Contains(expected, s.Calculation.msgList.Errors.Cast(Of MessageID).Select(Function(m) m.Text))
+        Dim lv As ListView = s.Find(Of ListView)(s.Message, "ListView1")
+        Assert.Contains(expected, lv.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+    End Sub
+
+    <Fact>
+    Public Sub InternalForces_ListsEachLoadCaseAndCombination()
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Calculate()
+        Assert.True(s.Calculation.Ok)
+        Dim b As Bearing = s.Calculation.Bearing(0)
+        Dim g1 As DataGrid = s.Find(Of DataGrid)(s.Forces, "DataGrid1")
+        Dim g2 As DataGrid = s.Find(Of DataGrid)(s.Forces, "DataGrid2")
+        Assert.Same(b.LoadCase, g1.DataSource)
+        Assert.Same(b.LoadCombi, g2.DataSource)
+        Assert.Equal(11, s.Forces.BindingContext(g1.DataSource).Count)
+        Assert.Equal(b.LoadCombi.Count, s.Forces.BindingContext(g2.DataSource).Count)
+        ' A combination is its formula over the load cases: the first one, evaluated by hand.
+        Dim ff As String = b.LoadCombi(0).Comment
+        For i As Integer = b.LoadCase.Count - 1 To 0 Step -1
+            ff = ff.Replace("L" & (i + 1), b.LoadCase(i).Vz.ToString)
+        Next
+        ADFormularParser.Obj.Formular = ff
+        Assert.Equal(ADFormularParser.Obj.Result, b.LoadCombi(0).Vz, 9)
+    End Sub
+End Class
