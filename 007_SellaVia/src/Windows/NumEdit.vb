@@ -132,8 +132,9 @@ Namespace Windows
         End Sub
 
         Protected Overrides Sub OnValidating(ByVal e As System.ComponentModel.CancelEventArgs)
-            ' Invalid text keeps the focus in the box.
-            If Not CheckText() Then e.Cancel = True
+            ' With RangeValue.Exception invalid text keeps the focus in the box; with MinMax a text
+            ' that is no number may stand (frmInput's position and remark boxes hold free text).
+            If Not CheckText() AndAlso _RangeOfValue = RangeValue.Exception Then e.Cancel = True
             MyBase.OnValidating(e)
         End Sub
 
