@@ -84,7 +84,14 @@ Public Class frmSplash
 
         ' This runs during Load before the language list is filled, so message boxes from the ping
         ' may appear before the form is shown.
-        CheckVersionLimit()
+        Try
+            CheckVersionLimit()
+        Catch ex As Exception
+            ' The WPF registration panel cannot be created (under Mono WindowsFormsIntegration and
+            ' WPF are missing): no start button, and the splash ends as on cancel once it is loaded.
+            StartButton.Visible = False
+            BeginInvoke(New EventHandler(AddressOf Cancel_Click), Me, EventArgs.Empty)
+        End Try
 
         ' The upper bound minus one leaves the last eLanguage name out of the list. Each entry is
         ' matched against NationalLanguage as I + 1.

@@ -14,7 +14,7 @@ Public Class CommonData
     Private _Culture As CultureInfo
     Private Shared _isTest As Boolean
     Private Shared _isLocal As Boolean
-    Private Shared _WebserviceUrl As String = "https://dalnono-software.example/register"
+    Private Shared _WebserviceUrl As String = My.Settings.WebserviceUrl
     Private Shared _WebServiceUrl_Test As String = "http://test.dalnono-software.example/register"
     Private Shared _WebServiceUrl_localhost As String = "http://dalnono.localhost:8888/register"
     ''' <summary>

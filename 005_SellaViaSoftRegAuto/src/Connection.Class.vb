@@ -14,14 +14,14 @@ Public Class Connection
     Private _log As Logging
 
     ''' <summary>
-    ''' Network availability plus a successful DNS lookup of a fixed public host count as internet
+    ''' Network availability plus a successful DNS lookup of the host in the setting ConnectivityCheckHost count as internet
     ''' access. Any exception gives False.
     ''' </summary>
     Public Shared Function isConnected() As Boolean
 
         Try
             If My.Computer.Network.IsAvailable Then
-                Dim lIPS() As System.Net.IPAddress = System.Net.Dns.GetHostAddresses("www.google.com")
+                Dim lIPS() As System.Net.IPAddress = System.Net.Dns.GetHostAddresses(My.Settings.ConnectivityCheckHost)
                 If lIPS(0).ToString.Length > 6 Then
                     Return True
                 Else
@@ -40,7 +40,7 @@ Public Class Connection
     End Function
 
     ''' <summary>
-    ''' Returns True only when an ICMP echo to the service address authority succeeds. A timeout or
+    ''' Returns True only when an ICMP echo to the service address host succeeds. A timeout or
     ''' any other status gives False, so a host that blocks ping reads as offline.
     ''' InvalidOperationException returns False without a message; other errors show a message box.
     ''' </summary>
@@ -53,7 +53,7 @@ Public Class Connection
             Try
                 If My.Computer.Network.IsAvailable Then
                     Dim PingSender As New Ping
-                    Dim PingReply As PingReply = PingSender.Send((New Uri(_UrlWebSerice).Authority))
+                    Dim PingReply As PingReply = PingSender.Send((New Uri(_UrlWebSerice).Host))
                     If PingReply.Status.Equals(IPStatus.Success) Then
                         value = True
                     ElseIf PingReply.Status.Equals(IPStatus.TimedOut) Then

@@ -69,6 +69,7 @@ Public Class InitAutoSoftReg
     ''' </summary>
     Private Sub NewUserDataFile(_SoftReg As IHDSoftReg)
         _log.WriteLogEntry("The user data file was not found", Logging.LogEntryType.Error_, "")
+        Me.UserData = New UserData
 
         AssignDefaultDataToUserData(_SoftReg)
 

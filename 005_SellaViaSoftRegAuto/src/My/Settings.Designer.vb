@@ -43,6 +43,24 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8888/register")>  _
+        Public ReadOnly Property WebserviceUrl() As String
+            Get
+                Return CType(Me("WebserviceUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("localhost")>  _
+        Public ReadOnly Property ConnectivityCheckHost() As String
+            Get
+                Return CType(Me("ConnectivityCheckHost"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 

@@ -1,0 +1,113 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports SellaVia.SoftReg
+Imports SellaVia.SoftRegAuto
+Imports Xunit
+
+''' <summary>
+''' The registration jobs of 005 (SellaVia.SoftRegAuto), driven as a caller of frmRegistration drives
+''' them, with the licence of the SellaVia.SoftReg stand-in, which refuses every licence.
+''' </summary>
+Public Class RegistrationTests
+    Implements IClassFixture(Of RegistrationFixture)
+
+    Private ReadOnly _softReg As IHDSoftReg = SRFactory.SoftReg("7DE", "YOUR_SOFTREG_KEY")
+
+    Private Function NewUser() As UserData
+        Return New UserData With {.GUID = Guid.NewGuid().ToString().ToUpper(), .RequestCode = _softReg.Requestkey, .Email = "max.mustermann@example.com", .Country = "DE"}
+    End Function
+
+    <Fact>
+    Public Sub ActivationWithAWrongKeyIsReportedInvalidAndStartStaysDisabled()
+        Using dialogs As New ModalDialogs(AddressOf ModalDialogs.FirstRunUser)
+            Using frm As New frmRegistration(_softReg, CallingFromSplash:=True)
+                frm.Show()
+                ModalDialogs.Find(Of TextBox)(frm, "txtAuthoristaionCode").Text = "1A2B-3C4D"
+                ModalDialogs.Find(Of Button)(frm, "btnActivate").PerformClick()
+
+                Assert.Contains(dialogs.Messages, Function(m) m.StartsWith(ModalDialogs.Text("Msg_SoftReg_Check_Failed")))
+                Assert.False(ModalDialogs.Find(Of Button)(frm, "btnOk").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserDataAcceptsAGoodEntryRejectsABadOneAndSavesUserRegDat()
+        Using dialogs As New ModalDialogs()
+            Using frm As New frmUserData(New UserData, New UserDataEx, New FindLanguage().Result)
+                frm.Show()
+                Dim email = ModalDialogs.Find(Of TextBox)(frm, "txtval_Email")
+                Dim panel = ModalDialogs.Find(Of Panel)(frm, "PanelEmail")
+                Dim errors = CType(GetType(frmUserData).GetProperty("ErrorProviderEmail", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm), ErrorProvider)
+
+                email.Text = "max.mustermann@example"
+                ModalDialogs.Find(Of Button)(frm, "btnApply").PerformClick()
+                Assert.Equal(ModalDialogs.Text("Error_EmailPattern"), errors.GetError(panel))
+
+                email.Text = "max.mustermann@example.com"
+                ModalDialogs.Find(Of TextBox)(frm, "txtval_Phone").Text = "030-1234567"
+                ModalDialogs.Find(Of Button)(frm, "btnApply").PerformClick()
+                Assert.Equal("", errors.GetError(panel))
+                ModalDialogs.Find(Of Button)(frm, "btnOk").PerformClick()
+            End Using
+        End Using
+
+        Dim saved = CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData)
+        Assert.Equal("max.mustermann@example.com", saved.Email)
+        Assert.True(ValidatingRegEx.TestTel(saved.Phone))
+        Assert.False(ValidatingRegEx.TestTel("+49 30 1234567"))
+    End Sub
+
+    <Fact>
+    Public Sub DsgvoConsentIsSavedAndReadBack()
+        Dim consent As New DSGVO_Data
+        Using dialogs As New ModalDialogs(Function(f)
+                                              f.BeginInvoke(Sub()
+                                                                ModalDialogs.Find(Of CheckBox)(f, "chkConsentRegistration").Checked = True
+                                                                ModalDialogs.Find(Of CheckBox)(f, "chkAcceptMarketing").Checked = True
+                                                                ModalDialogs.Find(Of Button)(f, "btnReadAndUnderstood").PerformClick()
+                                                            End Sub)
+                                              Return True
+                                          End Function)
+            Using frm As New frmDSGVO(consent)
+                frm.ShowDialog()
+            End Using
+        End Using
+
+        Dim handler = HandleDSGVO.GetInstance()
+        handler.Read_DSGVO_Data()
+        Assert.NotSame(consent, handler.DataDSGVO)
+        Assert.True(handler.DataDSGVO.IsConsentRegistration)
+        Assert.True(handler.DataDSGVO.IsConsentMarketing)
+        Assert.False(handler.DataDSGVO.IsConsentInformation)
+        Assert.True(handler.DataDSGVO.IsDSGVOFormClosedViaAcceptedButton)
+    End Sub
+
+    <Fact>
+    Public Sub WebRequestGetsTheServiceRefusalAndErrorHandlingMapsItToItsMessage()
+        CommonData.IsTest = False
+        Dim request As New Webrequest(New BuildWebRequest(NewUser()).RequestData)
+        Dim answer As New ErrorHandling(request.WebServiceAnswer, "BRA", "1.0")
+
+        Assert.Contains("<error>", request.WebServiceAnswer)
+        Assert.False(answer.Success)
+        Assert.Equal(String.Format("{0}{1}{1}{2}", ModalDialogs.Text("Msg_Error_ProgramNotInDB_0"), Environment.NewLine, ModalDialogs.Text("Msg_Error_ProgramNotInDB_1")), answer.Result)
+    End Sub
+
+    <Fact>
+    Public Sub OfflineEmailRequestBuildsTheMailtoText()
+        Dim user = NewUser()
+        Dim shown As String = Nothing
+        Using dialogs As New ModalDialogs(Function(f)
+                                              If TypeOf f Is frmDataTextRequest Then shown = ModalDialogs.Find(Of TextBox)(f, "txtEmailBody").Text
+                                              Return False
+                                          End Function)
+            EmailHandling.SendEmailWithRequestForRegistration(user, New UserDataEx, "BRA", _softReg, False, OfflineRequest:=True)
+        End Using
+
+        Assert.StartsWith("mailto: software-registration@vendor.example", shown)
+        Assert.Contains(_softReg.Requestkey, shown)
+        Assert.Contains(user.Email, shown)
+        Assert.Contains(user.GUID, shown)
+    End Sub
+End Class
