@@ -50,8 +50,9 @@ Namespace Global.JetOleDb
         End Sub
 
         ''' <summary>
-        ''' Adds the rows of the queried table to the named table of the DataSet, creating it with the
-        ''' source's columns if it is missing. Rows with a key already present are refreshed.
+        ''' Adds the rows of the queried table to the named table of the DataSet, as OleDb's Fill does:
+        ''' columns are matched by name and missing ones are added. Rows with a key already present
+        ''' are refreshed.
         ''' </summary>
         Public Function Fill(dataSet As DataSet, srcTable As String) As Integer
             Dim m As Match = Regex.Match(_selectCommandText, "^\s*SELECT\s+\*\s+FROM\s+\[?(\w+)\]?\s*;?\s*$", RegexOptions.IgnoreCase)
@@ -63,8 +64,15 @@ Namespace Global.JetOleDb
                 target.TableName = srcTable
                 dataSet.Tables.Add(target)
             End If
+            For Each column As DataColumn In source.Columns
+                If Not target.Columns.Contains(column.ColumnName) Then target.Columns.Add(column.ColumnName, column.DataType)
+            Next
             For Each row As DataRow In source.Rows
-                target.LoadDataRow(row.ItemArray, True)
+                Dim values(target.Columns.Count - 1) As Object
+                For Each column As DataColumn In source.Columns
+                    values(target.Columns(column.ColumnName).Ordinal) = row(column)
+                Next
+                target.LoadDataRow(values, True)
             Next
             Return source.Rows.Count
         End Function

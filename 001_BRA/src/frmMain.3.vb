@@ -344,6 +344,9 @@ Partial Public Class frmMain
 			If PrintDialog1.AllowSomePages Then
 				_PageFrame.Page = PrintDialog1.PrinterSettings.FromPage
 			End If
+			' The print-options and parts-list previews leave their preview controller on the document
+			' under Mono; the default controller (as in .NET) prints.
+			PrintDocument1.PrintController = New PrintControllerWithStatusDialog(New Printing.StandardPrintController())
 			PrintDocument1.Print()
 			' The range is reset to the full span so a later dialog does not open with the old
 			' selection.

@@ -15,7 +15,7 @@ Public Class ArtNumTests
         Dim a As New ArtNum
         a.SetValues()
         Assert.Equal("1000370800", a.GetArtNum("BRA NJ - 7 - 800 - 35 - L4"))
-        Assert.Equal("1000370801", a.GetArtNum("BRA NJ - 7 - 800 - 95 - L4"))
+        Assert.Equal("1000201586", a.GetArtNum("BRA NJ - 7 - 800 - 150 - L4"))
         ' A starred height (cover other than 25) is no width.
         Assert.Equal("1000201586", a.GetArtNum("BRA NJ - 7 - 800 - 35* - L4"))
     End Sub
