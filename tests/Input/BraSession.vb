@@ -23,6 +23,7 @@ Public Class BraSession
         Skizze.Display(Calculation)
         Input.frmSkizze = Skizze
         Input.Display(Data, Calculation, Graphic)
+        Input.Show()
         Input.Norm = Data_Element.eNorm.DIN
         Input.GeoCase = 1
         Result.frmSkizze = Skizze
