@@ -4,8 +4,9 @@ Public Class PrintOption
 
     Sub New()
         ' The fallback is the culture name from its fourth character on, for example "de-CH" gives
-        ' "CH". It is passed as the default for the Culture/Address setting.
-        Address = Setting.GetValue(Of String)("Culture", "Address", Threading.Thread.CurrentThread.CurrentCulture.Name.Substring(3))
+        ' "CH" (the invariant culture, as under Mono without a locale, gives ""). It is passed as the
+        ' default for the Culture/Address setting.
+        Address = Setting.GetValue(Of String)("Culture", "Address", Mid(Threading.Thread.CurrentThread.CurrentCulture.Name, 4))
     End Sub
 
     Public Input As Boolean = True
