@@ -3,8 +3,8 @@ Imports System.Globalization
 ''' <summary>
 ''' Evaluates formulas such as "1.35*(1.2+3.4)+1.5*-0.7" (+ - * / ^, brackets, signs). Numbers are
 ''' read in the current culture, the format the combination strings and Double.ToString write.
-''' Setting Formular evaluates it; on an error Result is 0, IsError True and ErrorText holds the
-''' text from ErrorExceptionText (language section "FormularParser").
+''' Setting Formular evaluates it; on an error (texts in ErrorExceptionText, language section
+''' "FormularParser") Result is 0 and IsError True.
 ''' </summary>
 Public Class ADFormularParser
     Public Shared ReadOnly Property Obj As New ADFormularParser
@@ -13,7 +13,6 @@ Public Class ADFormularParser
     Public ErrorExceptionText() As String = {"Syntax error", "Missing bracket", "Division by zero", "Empty formula"}
     Public ReadOnly Property Result As Double
     Public ReadOnly Property IsError As Boolean
-    Public ReadOnly Property ErrorText As String = String.Empty
     Private _Formular As String = String.Empty
     Private _Pos As Integer
 
@@ -29,11 +28,9 @@ Public Class ADFormularParser
                 _Result = Expression()
                 If _Pos < _Formular.Length Then Throw New FormatException(ErrorExceptionText(If(_Formular(_Pos) = ")"c, 1, 0)))
                 _IsError = False
-                _ErrorText = String.Empty
             Catch ex As FormatException
                 _Result = 0
                 _IsError = True
-                _ErrorText = ex.Message
             End Try
         End Set
     End Property

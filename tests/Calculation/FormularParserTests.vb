@@ -19,7 +19,6 @@ Public Class FormularParserTests
 
             ADFormularParser.Obj.Formular = "1.35*(1.2+3.4"
             Assert.True(ADFormularParser.Obj.IsError)
-            Assert.Equal(ADFormularParser.Obj.ErrorExceptionText(1), ADFormularParser.Obj.ErrorText)
         Finally
             Thread.CurrentThread.CurrentCulture = old
         End Try
