@@ -365,8 +365,8 @@ Public Class Data_Element
     Dim xmlString As String = ""
 
     With Me
-      xmlString = ("<Position value=""" & MyBase.Position.ToString & """ />" & _
-                  "<PosBem value=""" & ._PosBem.ToString & """ />" & _
+      xmlString = ("<Position value=""" & Security.SecurityElement.Escape(MyBase.Position.ToString) & """ />" & _
+                  "<PosBem value=""" & Security.SecurityElement.Escape(._PosBem.ToString) & """ />" & _
                   "<Anzahl value=""" & ._Anzahl.ToString & """ />" & _
                   "<Parameter>" & _
                   "<Norm value=""" & ._Norm.ToString & """ />" & _

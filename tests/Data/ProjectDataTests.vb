@@ -48,7 +48,7 @@ Public Class ProjectDataTests
     Private Shared Function NewPosition(ByVal Name As String, ByVal Marking As String, ByVal Anzahl As Integer, ByVal Spans As Integer) As Data_Element
         Dim el As New Data_Element
         el.Position = Name
-        el.PosBem = "Bem " & Name
+        el.PosBem = "Bem <&> " & Name
         el.Anzahl = Anzahl
         el.DeltaT = 20
         Dim geo As New GeoValueCase1
@@ -117,7 +117,7 @@ Public Class ProjectDataTests
         Assert.Same(comps(0), comps(0).List(0).Parent)
         Dim p2 As Data_Element = CType(comps(0).List(1), Data_Element)
         Assert.Equal("Pos 2", p2.Position)
-        Assert.Equal("Bem Pos 2", p2.PosBem)
+        Assert.Equal("Bem <&> Pos 2", p2.PosBem)
         Assert.Equal(1, p2.Anzahl)
         Assert.Equal(20.0F, p2.DeltaT)
         Assert.Equal(250.0, p2.GeoValue.l)
