@@ -154,7 +154,7 @@ Public Class GraphicBRAPLAN
 
             Dim Count As Integer = Collection.Count
             Dim NormForce As vp_Arrow = Collection.Item(Count - 2)
-            NormForce.SetValueWithText(_FontBearing.Bounds.Left + _FontBearing.Bounds.Width / 2, _FontBearing.Bounds.Top, 20, 270, "D", 1, 0, False)
+            NormForce.SetValueWithText(_FontBearing.Bounds.Left + _FontBearing.Bounds.Width / 2, _FontBearing.Bounds.Top, 20, 270, "D", 1, 0)
             NormForce.Tag = "D"
             ' Both force arrows are hidden when the anchor is cast into concrete.
             If _DataElement.BRA.CastIntoConcrete Then

@@ -1813,7 +1813,7 @@ Public Class GraphicCUT
             DL.TextPortrayal = vp_Viewport.eTextPortrayal.vp_Rotate_NoChange
             DL.SetValue(_Slab.Bounds.X, _
                        _Slab.Bounds.Y + _Slab.Bounds.Height, _
-                       _Slab.Bounds.X, _BRA.Element.Point(1).Y, "Dh*", vp_DimensionalObject.DL_TextAlign.eDLText_Center)
+                       _Slab.Bounds.X, _BRA.Element.Point(1).Y, "Dh*", vp_DimensionalObject.DL_TextAlign.BottomCenter)
             DL.TextPortrayal = tp
             ' As in the overview, Dh is shown only when the anchor is not cast into concrete.
             DL.Visible = Not _DataElement.BRA.CastIntoConcrete

@@ -45,8 +45,8 @@ Public Class BRAGraphic
         _Plan = New GraphicPLAN
         _Cut = New GraphicCUT
 
-        _Picture.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.e_MM
-        _Picture.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.e_MM
+        _Picture.Viewport.PrinterMeasure = vp_Viewport.eLongMeasure.mm
+        _Picture.Viewport.SecondaryLMeasure = vp_Viewport.eLongMeasure.mm
 
         Picture.Add(_Plan)
         Picture.Add(_Cut)

@@ -1,9 +1,9 @@
+Imports System
 Imports Microsoft.Win32
 Imports System.Windows
 Imports System.Windows.Controls
 Imports SellaVia
 Imports SellaVia.Language
-Imports Windows = System.Windows
 Imports System.IO
 Imports WindDIN_EN_1991_1_4_NA.WindOnVerticalWall
 

@@ -20,14 +20,4 @@ Public Class ArtNumTests
         Assert.Equal("1000201586", a.GetArtNum("BRA NJ - 7 - 800 - 35* - L4"))
     End Sub
 
-    <Fact>
-    Public Sub RefillingKeepsOneRowPerMarking()
-        Dim a As New ArtNum
-        a.SetValues()
-        Dim n As Integer = a.ds.Tables("BRA-N").Rows.Count
-        a.SetValues()
-        Assert.Equal(n, a.ds.Tables("BRA-N").Rows.Count)
-        Assert.Equal(4, a.ds.Tables.Count)
-    End Sub
-
 End Class

@@ -6,6 +6,7 @@ Imports Xunit
 ''' The language tables that ship with the program (Language\Language-BRA.*), read through
 ''' Language.Obj the way the forms do.
 ''' </summary>
+<Trait("Process", "Language")>
 Public Class LanguageTests
     Private Shared ReadOnly _Folder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Language") & Path.DirectorySeparatorChar
 
