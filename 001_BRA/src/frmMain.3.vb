@@ -345,9 +345,11 @@ Partial Public Class frmMain
 				_PageFrame.Page = PrintDialog1.PrinterSettings.FromPage
 			End If
 			' The print-options and parts-list previews leave their preview controller on the document
-			' under Mono; the default controller (as in .NET) prints.
+			' under Mono; the default controller (as in .NET) prints, and the previews get theirs back.
+			Dim PreviewController As Printing.PrintController = PrintDocument1.PrintController
 			PrintDocument1.PrintController = New PrintControllerWithStatusDialog(New Printing.StandardPrintController())
 			PrintDocument1.Print()
+			PrintDocument1.PrintController = PreviewController
 			' The range is reset to the full span so a later dialog does not open with the old
 			' selection.
 			With PrintDialog1.PrinterSettings

@@ -88,8 +88,7 @@ Public Class frmSplash
             CheckVersionLimit()
         Catch ex As Exception
             ' The WPF registration panel cannot be created (under Mono WindowsFormsIntegration and
-            ' WPF are missing): no start button, and the splash ends as on cancel once it is loaded.
-            StartButton.Visible = False
+            ' WPF are missing): the splash ends as on cancel once it is loaded.
             BeginInvoke(New EventHandler(AddressOf Cancel_Click), Me, EventArgs.Empty)
         End Try
 
@@ -145,28 +144,34 @@ Public Class frmSplash
             ' The ping runs on the UI thread, so loading waits until it returns.
             _isOnline = IsOnline(_IP_AdressDalnonoWebsite)
             StartButton.Visible = False
-
-            Dim _ehRegistration = New Integration.ElementHost()
-            _ehRegistration.Dock = DockStyle.Fill
-            Me.RegistrationPanel.Controls.Add(_ehRegistration)
-
-            Dim _RegistrationControl = New SellaVia.SoftReg.Auto.RegistrationControl(_SoftReg,
-                                                                                    True,
-                                                                                    False,
-                                                                                    True,
-                                                                                    False, "")
-            _RegistrationControl.InitializeComponent()
-            _ehRegistration.Child = _RegistrationControl
-
-            Me.RegistrationPanel.Visible = True
-            ' PBox was stretched over the whole form, so the panel must be brought in front of it.
-            Me.RegistrationPanel.BringToFront()
-
-            AddHandler _RegistrationControl.OkStart, AddressOf btnStart_Click
-            AddHandler _RegistrationControl.Canceling, AddressOf Cancel_Click
-            AddHandler _RegistrationControl.CurrentCultureChanged, AddressOf CurrentCultureChanged
+            ShowRegistrationPanel()
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Hosts the WPF registration control in RegistrationPanel.
+    ''' </summary>
+    Private Sub ShowRegistrationPanel()
+        Dim _ehRegistration = New Integration.ElementHost()
+        _ehRegistration.Dock = DockStyle.Fill
+        Me.RegistrationPanel.Controls.Add(_ehRegistration)
+
+        Dim _RegistrationControl = New SellaVia.SoftReg.Auto.RegistrationControl(_SoftReg,
+                                                                                True,
+                                                                                False,
+                                                                                True,
+                                                                                False, "")
+        _RegistrationControl.InitializeComponent()
+        _ehRegistration.Child = _RegistrationControl
+
+        Me.RegistrationPanel.Visible = True
+        ' PBox was stretched over the whole form, so the panel must be brought in front of it.
+        Me.RegistrationPanel.BringToFront()
+
+        AddHandler _RegistrationControl.OkStart, AddressOf btnStart_Click
+        AddHandler _RegistrationControl.Canceling, AddressOf Cancel_Click
+        AddHandler _RegistrationControl.CurrentCultureChanged, AddressOf CurrentCultureChanged
     End Sub
 
     Private _frmSplashRegistration As ISoftRegAuto_frmRegistration

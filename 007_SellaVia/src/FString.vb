@@ -8,7 +8,7 @@ Imports System.Text.RegularExpressions
 ''' out; &lt;/TAB[n]/&gt; or &lt;/TAB/n/&gt; moves on to n page units from the start of the text.
 ''' </summary>
 Public Class FString
-    Private Shared ReadOnly _Markup As New Regex("</ *(\w+) *(?:\[([0-9.]*)\])?/(.*?)/>", RegexOptions.Singleline)
+    Private Shared ReadOnly _Markup As New Regex("</ *(\w+) *(?:\[([0-9.]*)\]/>|/(.*?)/>)", RegexOptions.Singleline)
     Private _Format As StringFormat = New StringFormat(StringFormat.GenericTypographic)
     Private _TextWidth As Single
 

@@ -91,6 +91,27 @@ Public Class FileMenuTests
     End Sub
 
     <Fact>
+    Public Sub PageSetupStoresTheMarginsInThePrinterAndThePageFrame()
+        UiThread.Run(Sub()
+                         Dim Printer As SellaVia.Print_PHYSICAL = W.GetValue("_Printer")
+                         Dim PageFrame As SellaVia.PageFrame = W.GetValue("_PageFrame")
+                         Dim Offset As Single = PageFrame.ClientBound.Left - Printer.Margins.Left
+                         ' Mono's page setup dialog shows the margins in millimetres.
+                         Using answer As New DialogAnswerer(DialogAnswerer.On(Of Form)(
+                             Sub(f)
+                                 f.Controls.Find("textbox_left", True)(0).Text = "40"
+                                 DialogAnswerer.Click(f, "button_ok")
+                             End Sub))
+                             W.Click("PageSettingToolStripMenuItem")
+                             Assert.True(answer.AllAnswered)
+                         End Using
+                         ' 40 mm are 157/100 inch, read back with the factor 3.9.
+                         Assert.Equal(40, Printer.Margins.Left)
+                         Assert.Equal(Offset, PageFrame.ClientBound.Left - Printer.Margins.Left)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UnsavedChangesAreAskedForAndCancelKeepsTheProject()
         UiThread.Run(Sub()
                          W.Data.Project.BP(0) = "Haus D"

@@ -31,6 +31,7 @@ Friend Class MainWindow
 
         ' The program folder is the test's folder here (Load takes Application.StartupPath).
         SellaVia.Language.Obj.Init(AppDomain.CurrentDomain.BaseDirectory & "\Language\", "Language-BRA")
+        SellaVia.Language.Obj.InitHelp(AppDomain.CurrentDomain.BaseDirectory & "\Help\", "HLPBRA")
         Call_("Load_Setting")
         Dim PageResult As New PageResult
         SetValue("_PageResult", PageResult)

@@ -46,6 +46,15 @@ Public Class StatusBarTests
     End Sub
 
     <Fact>
+    Public Sub PlusStaysLockedWithTheShippedSettings()
+        UiThread.Run(Sub()
+                         Assert.False(BRAPlus.Obj.IsUnlock)
+                         Assert.False(CType(W.GetValue("PLUSToolStripMenuItem"), ToolStripItem).Available)
+                         Assert.False(CType(W.GetValue("PlusVersionBtn"), ToolStripItem).Available)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RightClickOpensNoMenuWithoutPlus()
         UiThread.Run(Sub()
                          Assert.False(BRAPlus.Obj.Active)

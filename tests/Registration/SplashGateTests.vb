@@ -4,8 +4,8 @@ Imports Xunit
 ''' <summary>
 ''' The licence check at start (frmSplash.CheckVersionLimit) with the SellaVia.SoftReg stand-in, which
 ''' refuses every licence. frmMain shows the splash, waits in close_Form and ends the program when
-''' IsCanceled is True. Under Mono the WPF registration panel cannot be created, and the splash ends
-''' as on cancel.
+''' IsCanceled is True. The check itself hides the start button; only the WPF registration panel,
+''' which cannot be created under Mono, fails after it, and the splash ends as on cancel.
 ''' </summary>
 Public Class SplashGateTests
     <Fact>

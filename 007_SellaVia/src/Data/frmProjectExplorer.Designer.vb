@@ -18,7 +18,6 @@ Namespace Data
         Friend WithEvents tbbCut As System.Windows.Forms.ToolBarButton
         Friend WithEvents tbbCopy As System.Windows.Forms.ToolBarButton
         Friend WithEvents tbbInsert As System.Windows.Forms.ToolBarButton
-        Friend WithEvents tbbEdit As System.Windows.Forms.ToolBarButton
         Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
 
         'Required by the Windows Form Designer
@@ -33,14 +32,13 @@ Namespace Data
             Me.tbbCut = New System.Windows.Forms.ToolBarButton
             Me.tbbCopy = New System.Windows.Forms.ToolBarButton
             Me.tbbInsert = New System.Windows.Forms.ToolBarButton
-            Me.tbbEdit = New System.Windows.Forms.ToolBarButton
             Me.TreeView1 = New System.Windows.Forms.TreeView
             Me.SuspendLayout()
             '
             'ToolBar1
             '
             Me.ToolBar1.Appearance = System.Windows.Forms.ToolBarAppearance.Flat
-            Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbNewComponent, Me.tbbNewPosition, Me.tbbDelete, Me.tbbCut, Me.tbbCopy, Me.tbbInsert, Me.tbbEdit})
+            Me.ToolBar1.Buttons.AddRange(New System.Windows.Forms.ToolBarButton() {Me.tbbNewComponent, Me.tbbNewPosition, Me.tbbDelete, Me.tbbCut, Me.tbbCopy, Me.tbbInsert})
             Me.ToolBar1.Divider = False
             Me.ToolBar1.DropDownArrows = True
             Me.ToolBar1.Name = "ToolBar1"
@@ -67,15 +65,11 @@ Namespace Data
             Me.tbbInsert.ImageIndex = 5
             Me.tbbInsert.Name = "tbbInsert"
             Me.tbbInsert.ToolTipText = "Einfügen"
-            Me.tbbEdit.ImageIndex = 6
-            Me.tbbEdit.Name = "tbbEdit"
-            Me.tbbEdit.ToolTipText = "Umbenennen"
             '
             'TreeView1
             '
             Me.TreeView1.Dock = System.Windows.Forms.DockStyle.Fill
             Me.TreeView1.HideSelection = False
-            Me.TreeView1.LabelEdit = True
             Me.TreeView1.Name = "TreeView1"
             Me.TreeView1.TabIndex = 1
             '

@@ -3,7 +3,7 @@ Namespace Data
     ''' The project explorer: a tree of the project folder with the project node and the Positions
     ''' node, which holds the components and positions of a StructureData. Selecting a node
     ''' selects its element in the data (folder nodes select Nothing). The tool bar adds, deletes,
-    ''' cuts, copies, inserts and renames elements.
+    ''' cuts, copies and inserts elements; a component's caption is edited in frmComponent.
     ''' </summary>
     Public Class frmProjectExplorer
         Inherits System.Windows.Forms.Form
@@ -222,14 +222,6 @@ Namespace Data
                 SelectSilently(Node)
             End If
         End Sub
-
-        Private Sub TreeView1_BeforeLabelEdit(ByVal sender As Object, ByVal e As NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit
-            e.CancelEdit = Not TypeOf e.Node.Tag Is StructureElement
-        End Sub
-
-        Private Sub TreeView1_AfterLabelEdit(ByVal sender As Object, ByVal e As NodeLabelEditEventArgs) Handles TreeView1.AfterLabelEdit
-            If e.Label IsNot Nothing Then CType(e.Node.Tag, StructureElement).Text = e.Label
-        End Sub
 #End Region
 
 #Region "Tool bar"
@@ -256,8 +248,6 @@ Namespace Data
                         _Data.CurrentComponent.Add(Copy)
                         AddAndSelect(Copy)
                     End If
-                Case 6
-                    If Element IsNot Nothing Then Node.BeginEdit()
             End Select
         End Sub
 
