@@ -32,6 +32,38 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub RegistrationAndUserDataAreLaidOutAsTheExampleOpensThem()
+        Dim problems As New List(Of String)
+        Dim userDataShown = 0
+        Using dialogs As New ModalDialogs(Function(f)
+                                              If TypeOf f Is frmUserData Then
+                                                  userDataShown += 1
+                                                  problems.AddRange(LayoutProblems(f))
+                                              End If
+                                              Return ModalDialogs.FirstRunUser(f)
+                                          End Function)
+            Using frm As New frmRegistration(_softReg, CallingFromSplash:=False)
+                frm.Show()
+                problems.AddRange(LayoutProblems(frm))
+                ModalDialogs.Find(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+                ModalDialogs.Find(Of Button)(frm, "btnEditUserData").PerformClick()
+            End Using
+        End Using
+
+        Assert.NotEqual(0, userDataShown)
+        Assert.Empty(problems)
+    End Sub
+
+    ''' <summary>Named controls without a size or outside their parent, and input controls lying on one another.</summary>
+    Private Shared Function LayoutProblems(parent As Control) As IEnumerable(Of String)
+        Dim named = parent.Controls.Cast(Of Control)().Where(Function(c) c.Name <> "").ToList()
+        Dim inputs = named.Where(Function(c) TypeOf c Is ButtonBase OrElse TypeOf c Is TextBoxBase OrElse TypeOf c Is ComboBox).ToList()
+        Return named.Where(Function(c) c.Width <= 0 OrElse c.Height <= 0 OrElse Not parent.ClientRectangle.Contains(c.Bounds)).Select(Function(c) $"{c.Name} {c.Bounds} in {parent.Name}").
+            Concat(From a In inputs, b In inputs Where String.CompareOrdinal(a.Name, b.Name) < 0 AndAlso a.Bounds.IntersectsWith(b.Bounds) Select $"{a.Name} on {b.Name}").
+            Concat(named.SelectMany(AddressOf LayoutProblems)).ToList()
+    End Function
+
+    <Fact>
     Public Sub UserDataAcceptsAGoodEntryRejectsABadOneAndSavesUserRegDat()
         Using dialogs As New ModalDialogs()
             Using frm As New frmUserData(New UserData, New UserDataEx, New FindLanguage().Result)
