@@ -41,16 +41,16 @@ Public Class BRADataTests
         ' SIA follows the edition for the resistance and always reads the Swiss lengths.
         data.Norm = Data_Element.eNorm.SIA
         Assert.True(data.Resistance(7).Mpl_yd < din2005)
-        Assert.Equal(350.0, data.Length(0).GetLengthRows(1).L)
+        Assert.Equal(700.0, data.Length(0).GetLengthRows(2).L)
         data.TypeDesignExamination = eTypeDesignExamination.BRA_2002
         Assert.Equal("BRA 100", data.Resistance(0).Name)
         Assert.Equal("BRA 100", data.ProfilGeo(0).Name)
-        Assert.Equal(350.0, data.Length(0).GetLengthRows(1).L)
+        Assert.Equal(700.0, data.Length(0).GetLengthRows(2).L)
 
         ' DIN reads the same resistance file for every edition, and the edition's lengths.
         data.Norm = Data_Element.eNorm.DIN
         Assert.Equal(din2005, data.Resistance(7).Mpl_yd)
-        Assert.Equal(800.0, data.Length(0).GetLengthRows(4).L)
+        Assert.Equal(800.0, data.Length(0).GetLengthRows(2).L)
 
         ' The balustrade has a French file but no Austrian one; the temperature has both.
         Dim cnomDIN As Double = data.Balustrade(0).Cnom_i

@@ -53,6 +53,28 @@ Public Class InputCalculationTests
     End Sub
 
     <Fact>
+    Public Sub Bra2002_WallDistanceLength_FindsTypeLengthAndArticleNumber()
+        Try
+            ' As frmMain's type menu sets it; frmMain then reloads the article numbers.
+            BRAData.Obj.TypeDesignExamination = eTypeDesignExamination.BRA_2002
+            s.Calculation.ArtNum.SetValues()
+            For Each norm In {Data_Element.eNorm.DIN, Data_Element.eNorm.SIA}
+                s.NewPosition(norm)
+                s.Choose("cbLengthType", Data_BRA.eBRALengthType.WallDistance)   ' the length type BRA 2002 adds and selects
+                s.Calculate()
+                Assert.True(s.Calculation.Ok, String.Join("; ", s.Calculation.msgList.Errors.Cast(Of MessageID).Select(Function(m) m.Text)))
+                Assert.InRange(CInt(s.Calculation.SelectedBRA), CInt(Data_BRA.eBRA.BRA_1), CInt(Data_BRA.eBRA.BRA_8))
+                Assert.True(s.Input.LocalData.BRA.Length > 0)
+                Assert.StartsWith("1000", s.Input.LocalData.BRA.ArticleNumber)
+                Assert.NotEqual("1000201586", s.Input.LocalData.BRA.ArticleNumber)   ' the number for a marking not in the table
+            Next
+        Finally
+            BRAData.Obj.TypeDesignExamination = eTypeDesignExamination.BRA_2005
+            s.Calculation.ArtNum.SetValues()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Din_WindFromTable_EdgeAreaUpTo20m_GivesLoadCasesOfTheTable()
         s.NewPosition(Data_Element.eNorm.DIN)
         s.Choose("cbWindInput", 0)      ' wind after the norm, not direct input
