@@ -392,7 +392,7 @@ Public Class LineLoad
         ' String.Format with {0} uses the current culture for the three doubles, as the other
         ' GetXML methods do.
         Return ("<LineLoad>" _
-            & String.Format("<Comment value='{0}'/>", _Comment) _
+            & String.Format("<Comment value='{0}'/>", Security.SecurityElement.Escape(_Comment)) _
             & String.Format("<Direction value='{0}'/>", _Direction.ToString) _
             & String.Format("<Vg value='{0}'/>", _Vg) _
             & String.Format("<Vq value='{0}'/>", _Vq) _

@@ -175,6 +175,7 @@ Public Class InitAutoSoftReg
         _ListOfSatelliteAssemlies = _Countrylist
 
         Me.SoftReg = _SoftReg
+        Me.UserDataEx = New UserDataEx
 
         _FileName_UserRegData = HandleUserData.GetFileName_UserReg_Dat
 

@@ -82,7 +82,11 @@ Public Class ProjectDataTests
         Dim eg As StructureComponent = _Data.RootComponent.AddComponent("EG")
         eg.Comment = "Erdgeschoss"
         eg.Add(NewPosition("Pos 1", "BRA 1 - K - 300", 2, 2))
-        eg.Add(NewPosition("Pos 2", "2 x BRA 2 - K - 350", 1, 3))
+        Dim p2 As Data_Element = NewPosition("Pos 2", "2 x BRA 2 - K - 350", 1, 3)
+        For Each c In {"Geländer & Brüstung", "Balkon 'Nord'"}
+            p2.LineLoads.Add(New LineLoad With {.Comment = c, .Vq = 1.5})
+        Next
+        eg.Add(p2)
         Dim og As StructureComponent = _Data.RootComponent.AddComponent("OG")
         og.Add(NewPosition("Pos 3", "", 4, 1))
     End Sub
@@ -124,6 +128,7 @@ Public Class ProjectDataTests
         Assert.Equal({101.0, 102.0, 103.0}, p2.GeoValue.lSpan.Cast(Of Double))
         Assert.Equal(16.0, CType(p2.GeoValue, GeoValueCase1).k)
         Assert.Equal(1.25, p2.Wind.wd)
+        Assert.Equal({"Geländer & Brüstung", "Balkon 'Nord'"}, p2.LineLoads.Cast(Of LineLoad).Select(Function(l) l.Comment))
         Assert.Equal("2 x BRA 2 - K - 350", p2.BRA.Marking)
         Assert.Equal("Art Pos 2", p2.BRA.ArticleNumber)
         Assert.Equal(4, CType(comps(1).List(0), Data_Element).Anzahl)

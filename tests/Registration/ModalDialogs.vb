@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' Answers the modal dialogs that 005's registration code opens while a test drives it. A WinForms
 ''' timer on the test's thread ticks inside their modal loops: message boxes are recorded and closed,
-''' other dialogs go to the test's handler (which acts through BeginInvoke) or are closed.
+''' other dialogs go to the test's handler (which acts through Act) or are closed. An exception that
+''' a button throws there is collected in Errors, and a dialog it left open is closed.
 ''' </summary>
 Friend NotInheritable Class ModalDialogs
     Implements IDisposable
@@ -13,10 +14,12 @@ Friend NotInheritable Class ModalDialogs
     Private ReadOnly _handler As Func(Of Form, Boolean)
     Private ReadOnly _handled As New HashSet(Of Form)
     Public ReadOnly Messages As New List(Of String)
+    Public ReadOnly Errors As New List(Of Exception)
 
     Public Sub New(Optional handler As Func(Of Form, Boolean) = Nothing)
         _handler = handler
         AddHandler _timer.Tick, AddressOf Answer
+        AddHandler Application.ThreadException, AddressOf Collect
         _timer.Start()
     End Sub
 
@@ -35,6 +38,25 @@ Friend NotInheritable Class ModalDialogs
         Next
     End Sub
 
+    Private Sub Collect(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Errors.Add(e.Exception)
+        _handled.Where(Function(f) f.Visible).ToList().ForEach(Sub(f) f.Close())
+    End Sub
+
+    ''' <summary>
+    ''' Runs steps in the dialog's loop. Mono keeps an exception of a BeginInvoke callback to itself, so
+    ''' it is handed to Application.ThreadException, where a real click's exception goes.
+    ''' </summary>
+    Public Shared Sub Act(f As Form, steps As Action)
+        f.BeginInvoke(Sub()
+                          Try
+                              steps()
+                          Catch ex As Exception
+                              Application.OnThreadException(ex)
+                          End Try
+                      End Sub)
+    End Sub
+
     Public Shared Function Find(Of T As Control)(owner As Control, name As String) As T
         Return CType(owner.Controls.Find(name, True).First(), T)
     End Function
@@ -50,17 +72,17 @@ Friend NotInheritable Class ModalDialogs
     ''' </summary>
     Public Shared Function FirstRunUser(f As Form) As Boolean
         If TypeOf f Is SellaVia.SoftRegAuto.frmDSGVO Then
-            f.BeginInvoke(Sub()
-                              Find(Of CheckBox)(f, "chkConsentRegistration").Checked = True
-                              Find(Of Button)(f, "btnReadAndUnderstood").PerformClick()
-                          End Sub)
+            Act(f, Sub()
+                       Find(Of CheckBox)(f, "chkConsentRegistration").Checked = True
+                       Find(Of Button)(f, "btnReadAndUnderstood").PerformClick()
+                   End Sub)
             Return True
         ElseIf TypeOf f Is SellaVia.SoftRegAuto.frmUserData Then
-            f.BeginInvoke(Sub()
-                              Find(Of TextBox)(f, "txtval_Email").Text = "max.mustermann@example.com"
-                              Find(Of Button)(f, "btnApply").PerformClick()
-                              Find(Of Button)(f, "btnOk").PerformClick()
-                          End Sub)
+            Act(f, Sub()
+                       Find(Of TextBox)(f, "txtval_Email").Text = "max.mustermann@example.com"
+                       Find(Of Button)(f, "btnApply").PerformClick()
+                       Find(Of Button)(f, "btnOk").PerformClick()
+                   End Sub)
             Return True
         End If
         Return False
@@ -68,5 +90,6 @@ Friend NotInheritable Class ModalDialogs
 
     Public Sub Dispose() Implements IDisposable.Dispose
         _timer.Dispose()
+        RemoveHandler Application.ThreadException, AddressOf Collect
     End Sub
 End Class

@@ -32,6 +32,20 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub FirstRunUserDataClosesOnOkAndRegistrationOpens()
+        IO.File.Delete(HandleUserData.GetFileName_UserReg_Dat())
+        IO.File.Delete(HandleUserData.GetFileName_UserRegDatEx())
+        Using dialogs As New ModalDialogs(AddressOf ModalDialogs.FirstRunUser)
+            Using frm As New frmRegistration(_softReg, CallingFromSplash:=False)
+                frm.Show()
+                Assert.Empty(dialogs.Errors)
+                Assert.True(frm.Visible)
+                Assert.Equal("max.mustermann@example.com", CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData).Email)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RegistrationAndUserDataAreLaidOutAsTheExampleOpensThem()
         Dim problems As New List(Of String)
         Dim userDataShown = 0
