@@ -5,7 +5,7 @@ Imports System.Windows.Forms
 ''' Answers the modal dialogs that 005's registration code opens while a test drives it. A WinForms
 ''' timer on the test's thread ticks inside their modal loops: message boxes are recorded and closed,
 ''' other dialogs go to the test's handler (which acts through Act) or are closed. An exception that
-''' a button throws there is collected in Errors, and a dialog it left open is closed.
+''' a button throws there is collected in Errors.
 ''' </summary>
 Friend NotInheritable Class ModalDialogs
     Implements IDisposable
@@ -40,7 +40,6 @@ Friend NotInheritable Class ModalDialogs
 
     Private Sub Collect(sender As Object, e As Threading.ThreadExceptionEventArgs)
         Errors.Add(e.Exception)
-        _handled.Where(Function(f) f.Visible).ToList().ForEach(Sub(f) f.Close())
     End Sub
 
     ''' <summary>
