@@ -25,7 +25,8 @@ namespace SellaVia.SoftReg.Auto.Class
         var next = pending.Pop();
         foreach (var subdir in Directory.GetDirectories(next))
         {
-          if (subdir.Contains("-") || subdir.Contains(@"\ru") || subdir.Contains(@"\es"))
+          var name = Path.GetFileName(subdir);
+          if (name.Contains("-") || name == "ru" || name == "es")
           {
             SubFolders.Add(subdir.Substring(subdir.LastIndexOf(@"\") + 1));
           }
