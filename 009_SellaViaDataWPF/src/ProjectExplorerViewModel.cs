@@ -422,6 +422,7 @@ namespace SellaVia.Data.WPF
             {
                 data.Refresh();
                 data.CreateClone();
+                CloneCheckedItems?.Clear();
             }
             else
             {
@@ -581,9 +582,9 @@ namespace SellaVia.Data.WPF
                 {
                     // The Select below reads the match stored by this Where predicate. That works
                     // because LINQ to Objects passes each element through Where and then Select
-                    // before taking the next one. Only parentheses in the name are escaped before
-                    // it starts the pattern.
-                    match = Regex.Match(n.Text, itemModel.Element.Text.Replace("(", "\\(").Replace(")", "\\)") + ComparePattern);
+                    // before taking the next one. The name is escaped before it starts the
+                    // pattern.
+                    match = Regex.Match(n.Text, Regex.Escape(itemModel.Element.Text) + ComparePattern);
                     return match.Success;
                 }).Select(m => match.Groups["Count"].Length == 0 ? 0 : Convert.ToInt32(match.Groups["Count"].Value)).OrderBy(k => k).ToList();
 
