@@ -32,10 +32,9 @@ Public Class FindLanguage
 #Region " Functions and Subs "
 
   ''' <summary>
-  ''' Walks all subfolders depth-first with an explicit stack. The match tests the full path, so
-  ''' "...\de-DE" yields "de-DE". Subfolders below a matching folder also match, and so does every
-  ''' folder when the base path contains "-". A folder that cannot be read throws out of the
-  ''' constructor.
+  ''' Walks all subfolders depth-first with an explicit stack. The match tests the folder's own
+  ''' name, so "...\de-DE" yields "de-DE" and "...\es" yields "es". A folder that cannot be read
+  ''' throws out of the constructor.
   ''' </summary>
   Private Function GetAllFiles(path As String) As List(Of String)
 
@@ -51,7 +50,8 @@ Public Class FindLanguage
 
       For Each d As String In Directory.GetDirectories(dir)
 
-        If d.Contains("-") Or d.Contains("\ru") Or d.Contains("\es") Then
+        Dim name As String = IO.Path.GetFileName(d)
+        If name.Contains("-") Or name = "ru" Or name = "es" Then
 
           result.Add(d.Substring(d.LastIndexOf("\") + 1))
 
