@@ -39,4 +39,28 @@ Public Class ProjectExplorerTests
         Assert.Null(compNode.IsChecked)
         Assert.Equal({compNode.Items(0)}, explorer.CheckedItems)
     End Sub
+
+    <Fact>
+    Public Sub PasteInsertsTheLastCopyAndNumbersCopiesOfANameWithBrackets()
+        Dim data As New StructureData(Assembly.GetExecutingAssembly(), "BRA")
+        data.RootComponent.Add(New StructurePosition With {.Position = "Pos [A]"})
+        data.RootComponent.Add(New StructurePosition With {.Position = "Pos 2"})
+        Dim explorer As New ProjectExplorerViewModel(data)
+        Dim positions As TreeViewItemViewModel = explorer.Items(0).Items(1)
+
+        ' The checked position pasted twice: the second copy gets the next number.
+        positions.Items(0).IsChecked = True
+        explorer.Copy()
+        explorer.Insert(Nothing)
+        explorer.Insert(Nothing)
+
+        ' A copy with nothing checked copies the selected position, and that one is pasted.
+        positions.Items(0).IsChecked = False
+        data.SelectedElement = positions.Items(1).Element
+        explorer.Copy()
+        explorer.Insert(Nothing)
+
+        Assert.Equal({"Pos [A]", "Pos 2", "Pos [A] - Copy (1)", "Pos [A] - Copy (2)", "Pos 2 (2) - Copy"},
+                     data.RootComponent.List.Select(Function(e) e.Text))
+    End Sub
 End Class
