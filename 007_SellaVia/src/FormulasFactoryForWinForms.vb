@@ -66,12 +66,11 @@ Namespace Formulas
                     Dim h As Single = Height(g, size, fontName)
                     Dim baseBox As Box = If(items.Count > 0, items(items.Count - 1), New Box With {.Paint = Sub(gr, x, y) Return})
                     Dim shift As Single = If(c = "^"c, -h * 0.45F, h * 0.25F)
-                    Dim b0 As Box = baseBox
-                    Dim combined As New Box With {.Width = b0.Width + script.Width,
-                        .Ascent = Math.Max(b0.Ascent, script.Ascent - shift), .Descent = Math.Max(b0.Descent, script.Descent + shift)}
+                    Dim combined As New Box With {.Width = baseBox.Width + script.Width,
+                        .Ascent = Math.Max(baseBox.Ascent, script.Ascent - shift), .Descent = Math.Max(baseBox.Descent, script.Descent + shift)}
                     combined.Paint = Sub(gr, x, y)
-                                         b0.Paint(gr, x, y)
-                                         script.Paint(gr, x + b0.Width, y + shift)
+                                         baseBox.Paint(gr, x, y)
+                                         script.Paint(gr, x + baseBox.Width, y + shift)
                                      End Sub
                     If items.Count > 0 Then items(items.Count - 1) = combined Else items.Add(combined)
                 Else

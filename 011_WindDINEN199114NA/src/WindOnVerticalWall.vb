@@ -260,10 +260,9 @@ Public Class WindOnVerticalWall
     ''' </summary>
     Public Function WkresCalculation(z As Linear, unit As MeasurementUnit(Of Pointload)) As Double
         Dim height = _wh(Linear.m)
-        Dim cpnet = _cpnet
         Dim cp = New Double(3) {}
         For i As Integer = 0 To 3
-            cp(i) = ByRatio(_totalLength(Linear.m) / height, _cpnetRatios, Function(row) cpnet(row)(i))
+            cp(i) = ByRatio(_totalLength(Linear.m) / height, _cpnetRatios, Function(row) _cpnet(row)(i))
         Next
 
         Dim sum As Double = 0
