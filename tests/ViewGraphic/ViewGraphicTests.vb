@@ -185,7 +185,7 @@ Public Class ViewGraphicTests
             Assert.False(s.Picture.Viewport.Enabled)
             Assert.Equal(1000.0, ne.Value)
             ne.Text = "1250"
-            ControlsTests.Raise(ne, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+            ControlsTests.Raise(ne, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Enter)))
             Assert.Single(results)
             Assert.False(results(0).Cancel)
             Assert.Equal(1250.0, CDbl(results(0).Value))

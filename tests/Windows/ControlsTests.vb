@@ -34,7 +34,7 @@ Public Class ControlsTests
         Dim seen As New List(Of Double)
         AddHandler ne.AfterChanged, Sub(s, e) seen.Add(CType(s, NumEdit).Value)
         ne.Text = "250"
-        Press(ne, ChrW(13))
+        Press(ne, ChrW(Keys.Enter))
         Assert.Equal(New Double() {250}, seen.ToArray())
         Assert.True(ne.NotError)
     End Sub
@@ -47,14 +47,14 @@ Public Class ControlsTests
         AddHandler ne.AfterChanged, Sub(s, e) changed += 1
         AddHandler ne.Cancel, Sub(s, e) cancelled += 1
         ne.Text = "900"
-        Press(ne, ChrW(13))
+        Press(ne, ChrW(Keys.Enter))
         Assert.Equal(0, changed)
         Assert.False(ne.NotError)
         Dim validating As New System.ComponentModel.CancelEventArgs
         Raise(ne, "OnValidating", validating)
         Assert.True(validating.Cancel)
         ' Escape gives the last good value back and tells the caller to cancel.
-        Press(ne, ChrW(27))
+        Press(ne, ChrW(Keys.Escape))
         Assert.Equal(1, cancelled)
         Assert.Equal(100.0, ne.Value)
     End Sub
@@ -66,7 +66,7 @@ Public Class ControlsTests
         Dim seen As New List(Of Double)
         AddHandler ne.AfterChanged, Sub(s, e) seen.Add(CType(s, NumEdit).Value)
         ne.Text = "45"
-        Press(ne, ChrW(13))
+        Press(ne, ChrW(Keys.Enter))
         Assert.Equal(New Double() {30}, seen.ToArray())
     End Sub
 

@@ -120,10 +120,10 @@ Namespace Windows
         End Sub
 
         Protected Overrides Sub OnKeyPress(ByVal e As System.Windows.Forms.KeyPressEventArgs)
-            If e.KeyChar = ChrW(13) Then
+            If e.KeyChar = ChrW(Keys.Enter) Then
                 e.Handled = True
                 Confirm(True)
-            ElseIf e.KeyChar = ChrW(27) Then
+            ElseIf e.KeyChar = ChrW(Keys.Escape) Then
                 e.Handled = True
                 Value = _LastValue
                 RaiseEvent Cancel(Me, EventArgs.Empty)
