@@ -58,7 +58,6 @@ Public Class StatusBarTests
     Public Sub RightClickOpensNoMenuWithoutPlus()
         UiThread.Run(Sub()
                          Assert.False(BRAPlus.Obj.Active)
-                         Dim StatusStrip1 As StatusStrip = W.GetValue("StatusStrip1")
                          Dim Tolerance As ToolStripItem = W.GetValue("ToolStripStatusLabelTolerance")
                          Dim OnMouseDown = GetType(ToolStripItem).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
                          OnMouseDown.Invoke(Tolerance, {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
