@@ -79,6 +79,8 @@ Public Class ArtNum
             ' Errors are only shown, not rethrown, so the data set may be left partly filled or
             ' empty.
             MessageBox.Show(ex.Message.ToString)
+        Finally
+            If conn IsNot Nothing Then conn.Close()
         End Try
     End Sub
     Public Function GetArtNum(ByVal Marking As String) As String
