@@ -276,7 +276,7 @@ Public Class CalPolygon
                 _PHI = 90.0
             End If
         Else
-            _PHI = (_Ix - _IU) / (_IXY)
+            _PHI = Math.Atan((_Ix - _IU) / (_IXY)) * 180.0 / Math.PI
         End If
 
         SetBounds()
