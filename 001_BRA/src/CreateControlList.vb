@@ -20,14 +20,30 @@ Public Class CreateControlList
 
         Dim objMnu As System.Windows.Forms.MenuItem
 
+        ' The key is the chain of positions from the top-level item down to this item, so items
+        ' of different submenus yield different keys.
+        MenuItemList.Add(String.Format("mnu_{0}={1}", GetMenuKey(Mnu), Mnu.Text))
+
         For Each objMnu In Mnu.MenuItems
-            ' Index is the position within the parent menu, so items of different submenus can
-            ' yield the same key.
-            MenuItemList.Add(String.Format("mnu_{0}={1}", objMnu.Index.ToString, objMnu.Text))
-            WriteMenuItems(objMnu)
+            GetMenuItems(objMnu)
         Next
 
     End Sub
+
+    Private Function GetMenuKey(ByVal Mnu As System.Windows.Forms.MenuItem) As String
+
+        Dim key As String = Mnu.Index.ToString
+        Dim objParent As System.Windows.Forms.Menu = Mnu.Parent
+
+        While TypeOf objParent Is System.Windows.Forms.MenuItem
+            Dim objItem As System.Windows.Forms.MenuItem = DirectCast(objParent, System.Windows.Forms.MenuItem)
+            key = objItem.Index.ToString & "_" & key
+            objParent = objItem.Parent
+        End While
+
+        Return key
+
+    End Function
 
     Private Sub WriteMenuItems(ByVal Mnu As System.Windows.Forms.Menu)
 
@@ -95,6 +111,16 @@ Public Class CreateControlList
         ' The file lies next to the executable and is named after the product.
         ' Encoding.Default is the system's ANSI code page.
         Dim sw As New System.IO.StreamWriter(System.Windows.Forms.Application.StartupPath & "\" & System.Windows.Forms.Application.ProductName & ".txt", append, System.Text.Encoding.Default)
+
+        MenuItemList.Clear()
+        ButtonList.Clear()
+        CheckBoxList.Clear()
+        ComboBoxList.Clear()
+        GroupBoxList.Clear()
+        LabelList.Clear()
+        RadioButtonList.Clear()
+        TabPageList.Clear()
+        OtherList.Clear()
 
         WriteControls(Con)
 
