@@ -847,7 +847,7 @@ Public Class GraphicCUT
             MaxPoint.Y = GetMax(_Slab.Bounds.Y + _Slab.Bounds.Height, _Balustrade.Bounds.Y + _Balustrade.Bounds.Height, _BRA.Bounds.Y + _BRA.Bounds.Height, _Loads.Bounds.Y + _Loads.Bounds.Height)
 
             _ElementBounds.X = MinPoint.X
-            _ElementBounds.Y = MinPoint.X
+            _ElementBounds.Y = MinPoint.Y
             _ElementBounds.Width = MaxPoint.X - MinPoint.X
             _ElementBounds.Height = MaxPoint.Y - MinPoint.Y
 
@@ -894,6 +894,7 @@ Public Class GraphicCUT
                 End If
             Next
             ' One more line height of spacing before the hh dimension line.
+            If dlcut Is Nothing Then dlcut = CType(Collection.Item(startIndexDL + 1), vp_Dimensional_Line)
             pX += dlcut.Height
 
             startIndexDL += 1
@@ -953,7 +954,7 @@ Public Class GraphicCUT
                                    Y, "bD")
 
             End Select
-            If _DataElement.BRA.CastIntoConcrete Then
+            If _DataElement.BRA.CastIntoConcrete Or _DataElement.GeoCase = 7 Or _DataElement.GeoCase = 8 Or _DataElement.GeoCase = 9 Then
                 dlcut.Visible = False
             Else
                 dlcut.Visible = True
@@ -1719,7 +1720,7 @@ Public Class GraphicCUT
             _GeoCase = GeoCase
             _DataElement = DataElement
             Clear()
-            Dim NumberDL As Integer = 11
+            Dim NumberDL As Integer = 12
             ' Index 9 (the extra line to balustrade point 1) exists only outside cases 5 and 9.
             ' MinViewDLineDetail and the li offset in Modify depend on this same count.
             If Not _GeoCase = 5 And Not _GeoCase = 9 Then NumberDL += 1
@@ -1847,7 +1848,7 @@ Public Class GraphicCUT
                 Y = _BRA.Element.Point(2).Y + 1.0!
                 Dim OffsetY = 2.0!
                 ' The M2 heading (texts 0 and 1) appears only for the Adjust type; texts 2 to 7
-                ' are always shown in this branch.
+                ' are shown in this branch, except text 6 for the "N.N" fixing.
                 If _DataElement.BRA.Type = Data_BRA.eBRAType.Adjust Then
                     _MontageText(0).SetValue(X, Y + OffsetY, _txt(0))
                     _MontageText(1).SetValue(X, Y, String.Format("BRA - M2 - {0}", _DataElement.BRA.Selected.ToString))
@@ -1885,6 +1886,7 @@ Public Class GraphicCUT
                 For i = 2 To _MontageText.GetUpperBound(0)
                     _MontageText(i).Visible = True
                 Next
+                If _DataElement.BRA.RecommendedFixing = "N.N" Then _MontageText(6).Visible = False
                 ' The marking is centred over the y span, halfway between anchor points 2 and 1 in
                 ' height.
                 _BRAMarking.SetValue(_BRA.Element.Point(1).X - 6.5 - _DataElement.BRA.y / 2.0!, _
