@@ -192,6 +192,7 @@ Public Class PageResult
         ' The logo appears only on page 1, placed relative to the printer margins and sized 32 x
         ' 20 mm.
         If Page = 1 Then g.DrawImage(logo, New RectangleF(_Printer.MarginBounds.Right - 60, _Printer.MarginBounds.Top + 22, 32, 20))
+        logo.Dispose()
         g.Restore(gst_)
 
         ' After a full pass the frame's row sits at the end of the report, so this stores the
