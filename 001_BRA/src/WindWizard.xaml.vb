@@ -342,10 +342,10 @@ Partial Public Class WindWizard
         ' Zone Third fills the list up to three items and restores the previous selection index.
         If (_Wind.WindZone = WindZoneType.Third) Then
             Dim selected As Integer = GroundComboBox.SelectedIndex
-            If (GroundComboBox.Items.Count < 2) Then
+            If Not GroundComboBox.Items.Contains(GeneralRuleGroundCategoryType.II) Then
                 GroundComboBox.Items.Add(GeneralRuleGroundCategoryType.II)
             End If
-            If (GroundComboBox.Items.Count < 3) Then
+            If Not GroundComboBox.Items.Contains(GeneralRuleGroundCategoryType.I) Then
                 GroundComboBox.Items.Add(GeneralRuleGroundCategoryType.I)
             End If
             GroundComboBox.SelectedIndex = selected
@@ -357,7 +357,7 @@ Partial Public Class WindWizard
 
         _Wind.GeneralRuleGroundCategory = GroundComboBox.SelectedItem
         If (((_Wind.WindZone = WindZoneType.Third) And (_Wind.GeneralRuleGroundCategory = GeneralRuleGroundCategoryType.I)) And (_Wind.h(Measurement.Linear.m) > 10)) Then
-            System.Windows.Forms.MessageBox.Show("BuildingGT10m", "BRA", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(_Language.GetString("BuildingGT10m"), "BRA", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             hNumericUpDown.Text = "10"
         End If
         RefreshValues()
@@ -508,6 +508,7 @@ Partial Public Class WindWizard
 
 
     Private Sub hNumericUpDown_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs)
+        Try
         If (hNumericUpDown.Text.Length = 0) Then
             hNumericUpDown.Text = "0"
 
@@ -516,7 +517,7 @@ Partial Public Class WindWizard
         ' Writing Text inside this handler fires it again. The nested call sees the capped value,
         ' stores it and refreshes, and then this call carries on with the same text.
         If (((_Wind.WindZone = WindZoneType.Third) And (_Wind.GeneralRuleGroundCategory = GeneralRuleGroundCategoryType.I)) And (Convert.ToDouble(hNumericUpDown.Text) > 10)) Then
-            System.Windows.Forms.MessageBox.Show("BuildingGT10m", "BRA", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+            System.Windows.Forms.MessageBox.Show(_Language.GetString("BuildingGT10m"), "BRA", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
             hNumericUpDown.Text = "10"
         End If
 
@@ -537,9 +538,13 @@ Partial Public Class WindWizard
             hdurchd.Text = "N.N"
         End If
         RefreshValues()
+        Catch ex As Exception
+            ShowExceptionInStatusbar(ex)
+        End Try
     End Sub
 
     Private Sub bNumericUpDown_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs)
+        Try
         If (bNumericUpDown.Text.Length = 0) Then
             bNumericUpDown.Text = "0"
         End If
@@ -547,6 +552,9 @@ Partial Public Class WindWizard
         _Wind.b(Measurement.Linear.m) = Convert.ToDouble(bNumericUpDown.Text)
 
         RefreshValues()
+        Catch ex As Exception
+            ShowExceptionInStatusbar(ex)
+        End Try
     End Sub
 
     Private Sub dNumericUpDown_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs)
@@ -557,9 +565,11 @@ Partial Public Class WindWizard
 
             _Wind.d(Measurement.Linear.m) = Convert.ToDouble(dNumericUpDown.Text)
 
-            ' With d = 0 the ratio text is left as it was.
+            ' With d = 0 the ratio shows "N.N".
             If Not _Wind.d(Measurement.Linear.m) = 0 Then
                 hdurchd.Text = String.Format("{0:0.###}", _Wind.h(Measurement.Linear.m) / _Wind.d(Measurement.Linear.m))
+            Else
+                hdurchd.Text = "N.N"
             End If
             RefreshValues()
         Catch ex As Exception
@@ -569,12 +579,16 @@ Partial Public Class WindWizard
     End Sub
 
     Private Sub LoadAreaNumericUpDown_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs)
+        Try
         If (LoadAreaNumericUpDown.Text.Length = 0) Then
             LoadAreaNumericUpDown.Text = "0"
         End If
 
         _Wind.A(Measurement.Surface.m2) = Convert.ToDouble(LoadAreaNumericUpDown.Text)
         RefreshValues()
+        Catch ex As Exception
+            ShowExceptionInStatusbar(ex)
+        End Try
     End Sub
 
     Private Sub PrintToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.Windows.RoutedEventArgs)
@@ -636,6 +650,9 @@ Partial Public Class WindWizard
 
         LocationComboBox.Visibility = Windows.Visibility.Collapsed
         TLEdit.Visibility = Windows.Visibility.Collapsed
+
+        Dim loadArea As Double
+        If Double.TryParse(LoadAreaNumericUpDown.Text, loadArea) Then _Wind.A(Measurement.Surface.m2) = loadArea
 
         RefreshValues()
     End Sub
