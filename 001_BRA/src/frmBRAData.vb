@@ -137,6 +137,10 @@ Public Class frmBRAData
         ' and picture it gets.
         picBoxProfilGeo.Visible = index <= 1
         Splitter2.Visible = picBoxProfilGeo.Visible
+        If picBoxProfilGeo.Image IsNot Nothing Then
+            picBoxProfilGeo.Image.Dispose()
+            picBoxProfilGeo.Image = Nothing
+        End If
         If picBoxProfilGeo.Visible Then
             ' With a drawing, the grid docks at the top and Splitter2 divides the space between
             ' grid and picture. Without one, the grid fills the whole area.
@@ -769,8 +773,8 @@ Public Class frmBRAData
     End Sub
     Private Sub SaveSettings()
         ' Position and size are stored only in the normal window state, so closing while minimized
-        ' or maximized keeps the last restored bounds. The two splitter values below are written
-        ' in every state.
+        ' or maximized keeps the last restored bounds. The splitter width below is written in
+        ' every state, the grid height in every state but minimized.
         If WindowState = FormWindowState.Normal Then
             SellaVia.Setting.SetValue(Me.Name, "Left", Me.Left.ToString)
             SellaVia.Setting.SetValue(Me.Name, "Top", Me.Top.ToString)
@@ -782,7 +786,9 @@ Public Class frmBRAData
         ' DataGrid1.Height. With the designer sizes, 626 client height minus 402 for the picture
         ' minus 4 for the splitter gives 220, the grid height that LoadSettings restores under
         ' "Splitter_V".
-        SellaVia.Setting.SetValue(Me.Name, "Splitter_V", (Me.ClientSize.Height - picBoxProfilGeo.Size.Height - Splitter2.Size.Height).ToString)
+        If WindowState <> FormWindowState.Minimized Then
+            SellaVia.Setting.SetValue(Me.Name, "Splitter_V", (Me.ClientSize.Height - picBoxProfilGeo.Size.Height - Splitter2.Size.Height).ToString)
+        End If
     End Sub
     Private Sub mnuCopy_Click(sender As Object, e As EventArgs) Handles mnuCopy.Click
         Dim obj As UtilCSharp.DataGridToClipboard
