@@ -9,10 +9,11 @@ Public Class frmComponent
 
     Public Sub New()
         InitializeComponent()
+        SetLanguage()
     End Sub
 
     ''' <summary>
-    ''' The constructor applies no texts, so the designer defaults show until the first language
+    ''' The constructor applies the current texts; this reapplies them on each language
     ''' change.
     ''' </summary>
     Private Sub _Language_Changed(ByVal Sender As Object, ByVal e As System.EventArgs) Handles _Language.Changed
@@ -34,7 +35,9 @@ Public Class frmComponent
     Private Sub txtCaption_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtCaption.LostFocus
         ' Needs Display to have set _Data first. Saves only the caption; the description is
         ' written back only when the selection changes.
-        _Data.SelectedElement.Text = txtCaption.Text
+        If TypeOf _Data.SelectedElement Is SellaVia.Data.StructureComponent Then
+            _Data.SelectedElement.Text = txtCaption.Text
+        End If
     End Sub
 
     Public Sub Display(ByVal Data As SellaVia.Data.StructureData)
