@@ -202,7 +202,7 @@ Partial Public Class frmInput
             _DataElement.LineLoads(2).Direction = LoadDirection.Vertical
             _DataElement.LineLoads(3).Comment = "H2:" & .GetString("common_H1")
             _DataElement.LineLoads(4).Comment = "V2:" & .GetString("common_V1")
-            _DataElement.LineLoads(2).Direction = LoadDirection.Vertical
+            _DataElement.LineLoads(4).Direction = LoadDirection.Vertical
             DataGridLineLoads.Columns(0).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft ' Text left
 
             ' Angaben
