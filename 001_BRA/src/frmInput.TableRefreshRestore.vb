@@ -469,7 +469,7 @@ Partial Public Class frmInput
         ' Only an element with more than one span entry fills neLSpan. A single-span element shows
         ' 0, which RefreshGeoValues reads back as no split.
         If _DataElement.GeoValue.lSpan.Count > 1 Then
-            neLSpan.Value = _DataElement.GeoValue.lSpan(1).ToString
+            neLSpan.Value = _DataElement.GeoValue.lSpan(0).ToString
         Else
             neLSpan.Value = "0"
         End If
