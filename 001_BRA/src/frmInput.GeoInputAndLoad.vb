@@ -661,6 +661,7 @@ Partial Public Class frmInput
         _DataElement.LineLoads(1).eV = 120
         'SIVER1:
         _DataElement.LineLoads(2).Comment = "V1:Blumenkästen"
+        _DataElement.LineLoads(2).Direction = LoadDirection.Vertical
         _DataElement.LineLoads(2).Vg = 0.35
         _DataElement.LineLoads(2).eV = 0.0
 
