@@ -178,7 +178,7 @@ Public Class frmInternalForces
         ' Any exception from clearing the current cell is ignored, so deactivation never fails.
         Try
         Me.DataGrid1.CurrentCell = Nothing
-        Me.DataGrid1.CurrentCell = Nothing
+        Me.DataGrid2.CurrentCell = Nothing
         Catch
 
         End Try
