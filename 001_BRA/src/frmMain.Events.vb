@@ -233,7 +233,7 @@ Partial Public Class frmMain
 
 		Dim SL As New PartsList
 		Dim Dlg As New frmPartsList
-		Dim SaveTape As PageResult.ePageTape
+		Dim SaveTape As PageResult.ePageTape = _PageResult.PageType
 
 		' The Finally block always detaches and disposes the parts list and restores the page
 		' type, even if the dialog or printing throws.
