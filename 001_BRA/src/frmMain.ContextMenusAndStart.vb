@@ -177,9 +177,8 @@ Partial Public Class frmMain
         If _Calculation IsNot Nothing Then
             _Calculation.Clear()
         End If
-        ' Whichever item was clicked, the new value is the inverse of A4ToolStripMenuItem's check
-        ' state.
-        _BRA.HighGradeReinforcement = Not A4ToolStripMenuItem.Checked
+        ' Whichever item was clicked, the new value is the inverse of the stored value.
+        _BRA.HighGradeReinforcement = Not _BRA.HighGradeReinforcement
     End Sub
 
     Private Sub ContextMenuStripBRATyp_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStripBRATyp.Opening
