@@ -102,7 +102,7 @@ Public Class frmMessage
 
             For i = 0 To _msgList.Warning.Count - 1
                 iNewItem = New ListViewItem(_msgList.Warning.Item(i).Text, 2)
-                If _msgList.Warning.Item(i).ID < 0 Then iNewItem.SubItems.Add(_msgList.Warning.Item(i).ID.ToString)
+                If _msgList.Warning.Item(i).ID > 0 Then iNewItem.SubItems.Add(_msgList.Warning.Item(i).ID.ToString)
                 .Items.Add(iNewItem)
             Next
 
