@@ -221,8 +221,9 @@ Public Class frmPartsList
             Setting.SetValue(Name, "Splitter_H", DataGrid_Pos.Size.Height.ToString)
             Setting.SetValue(Name, "Splitter_H2", DataGrid_BRASum.Size.Height.ToString)
 
-            Setting.SetValue(Name, "SelectTyp", _PList.SelectTyp.ToString)
         End If
+
+        Setting.SetValue(Name, "SelectTyp", _PList.SelectTyp.ToString)
     End Sub
 
     ''' <summary>
