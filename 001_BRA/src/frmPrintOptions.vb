@@ -56,6 +56,7 @@ Public Class frmPrintOptions
     Public Function Display(ByVal PrintOptions As PrintOption, ByVal PrintDoc As PrintDocument) As DialogResult
 
 
+        _Language = SellaVia.Language.Obj
         _PrintOptions = PrintOptions
         PrintPreviewControl1.Document = PrintDoc
         _PrintDocument = PrintDoc
@@ -136,6 +137,11 @@ Public Class frmPrintOptions
         SetLanguage()
         FillLanguageComboBox()
     End Sub
+
+    Private Sub frmPrintOptions_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        _Language = Nothing
+        _PrintDocument = Nothing
+    End Sub
     Private Sub FillLanguageComboBox()
         Dim ___DalnonoCountries As List(Of IContactData) = DalnonoContact.CountryContacts.Countries
         Dim ___LanguageCollector As New LanguageCollector()
@@ -144,9 +150,10 @@ Public Class frmPrintOptions
         Dim il As New ImageList
         LanguageImageComboBox.ImageList = il
 
-        ' The default is the culture name after its language part, e.g. "de-CH" gives "CH", so the
-        ' culture name must be at least four characters long.
-        Dim ___CurrentAddress As String = SellaVia.Setting.GetValue(Of String)("Culture", "Address", Thread.CurrentThread.CurrentCulture.Name.Substring(3))
+        ' The default is the culture name after its language part, e.g. "de-CH" gives "CH"; a
+        ' culture name shorter than four characters gives an empty default.
+        Dim ___CultureName As String = Thread.CurrentThread.CurrentCulture.Name
+        Dim ___CurrentAddress As String = SellaVia.Setting.GetValue(Of String)("Culture", "Address", If(___CultureName.Length > 3, ___CultureName.Substring(3), String.Empty))
         Dim ___AddressPosition As Integer = -1
         Dim i As Integer
         For i = 0 To ___DalnonoCountries.Count - 1
