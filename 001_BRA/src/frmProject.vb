@@ -151,7 +151,7 @@ Public Class frmProject
 
 
     Private Sub frmProject_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.VisibleChanged
-        RaiseEvent ChangedVisible(Me, True)
+        RaiseEvent ChangedVisible(Me, Me.Visible)
     End Sub
 
     Public Sub DataSelectedElementChanged(ByVal sender As Object, ByVal e As System.EventArgs) Implements IDataSelectedElementHandling.DataSelectedElementChanged
