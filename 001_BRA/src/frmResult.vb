@@ -283,6 +283,8 @@ Public Class frmResult
                 Status_Mplzd.Status = VisualStatus.eVisualStatus.Ok
             End If
 
+            Dim oldFormula As System.Drawing.Bitmap = _Formula_41
+
             Select Case _Calculation.DataElement.Norm
                 Case Data_Element.eNorm.ChinaGB50017, Data_Element.eNorm.BulgariaNAD
 
@@ -310,6 +312,8 @@ Public Class frmResult
                     pbFormula2.Width = pbFormula2.Image.Width
                     pbFormula2.Height = pbFormula2.Image.Height
             End Select
+
+            If oldFormula IsNot Nothing AndAlso oldFormula IsNot _Formula_41 Then oldFormula.Dispose()
 
             lbl_SR.Text = String.Format("= {0} {1} {2}", (_Calculation.MaxSR).ToString("0.00"), CompareString(_Calculation.MaxSR, 1.0, 2), (1).ToString("0.0"))
             ' Needs at least one bearing and MaxSR_Combi as a valid index into its LoadCombi list;
