@@ -28,7 +28,7 @@ Public Class frmSkizze
     Set(ByVal Value As SellaVia.Print_PHYSICAL)
       ' The margins are cached here and re-applied to PrintDocument1 each time the scale window
       ' opens.
-      _Printer = Value : _PrinterMargins = Value.Margins
+      _Printer = Value : If Value IsNot Nothing Then _PrinterMargins = Value.Margins
       ' Printing stays available only while the printer reports no invalid-printer state.
       If _Printer IsNot Nothing Then mnuPicPrint.Enabled = Not _Printer.InvalidPrinterException
     End Set
@@ -191,6 +191,10 @@ Public Class frmSkizze
     graphicMenu1.AddIcon(mnuZoomMINUS, 9)
   End Sub
 
+  Private Sub frmSkizze_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    _BkBitmap.Dispose()
+  End Sub
+
   Public Sub NewCase(ByVal GeoCase As Integer, ByVal Ds As DataSet)
     _GeoCase = GeoCase
     ' InitGeoInput must run first. It replaces _DataElement, so loads from the previous case are
@@ -244,10 +248,12 @@ Public Class frmSkizze
 
   Private Sub mnuPicPrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuPicPrint.Click
     If Show_ScaleWindow() Then
-      With New PrintPreviewDialog
-        .Document = PrintDocument1
-        .ShowDialog()
-      End With
+      Using Preview As New PrintPreviewDialog
+        With Preview
+          .Document = PrintDocument1
+          .ShowDialog()
+        End With
+      End Using
     End If
   End Sub
 
