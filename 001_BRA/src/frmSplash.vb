@@ -227,7 +227,9 @@ Public Class frmSplash
 
     Private Sub frmSplash_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The form has no border style, so a 2-pixel frame is drawn around it.
-        e.Graphics.DrawRectangle(New Pen(Color.Black, 2), 1, 1, Me.Width - 2, Me.Height - 2)
+        Using framePen As New Pen(Color.Black, 2)
+            e.Graphics.DrawRectangle(framePen, 1, 1, Me.Width - 2, Me.Height - 2)
+        End Using
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles StartButton.Click
@@ -276,7 +278,12 @@ Public Class frmSplash
                 GraphicsUnit.Pixel, attributes)
 
             g.Dispose()
+            bmOverlay.Dispose()
+            bmMeldator.Dispose()
+            attributes.Dispose()
+            Dim oldImage As Image = .Image
             .Image = bmpBase
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             .Top = 0
             .Left = 0
             .Width = Me.Width
