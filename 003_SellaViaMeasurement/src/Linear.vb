@@ -32,19 +32,19 @@ Public Class Linear
         If text.Contains("'") Then
             Try
                 Dim textTemp = text
-                ' The trailing space lets a single-apostrophe feet token at the very end
-                ' match, since those patterns need one more character after the apostrophe.
+                ' A trailing space is appended; the single-apostrophe feet patterns only
+                ' check that no second apostrophe follows, so a feet token at the end matches.
                 text &= " "
 
                 'pattern as string suchen mit apostroph, die ohne sind dann inch
                 ' 12' 8/9''
                 ' 45'
 
-                Dim pattern = "(\d+[,|\.]?\d*'[^'])|(\d*\s*\(*\d+\/\d+\)*'[^'])|(\d+[,|\.]?\d*'')|(\d*\s*\(*\d+\/\d+\)*'')"
+                Dim pattern = "(\d+[,|\.]?\d*'(?!'))|(\d*\s*\(*\d+\/\d+\)*'(?!'))|(\d+[,|\.]?\d*'')|(\d*\s*\(*\d+\/\d+\)*'')"
                 Dim regex As System.Text.RegularExpressions.Regex = New System.Text.RegularExpressions.Regex(pattern)
                 Dim valueCM As Double = 0
 
-                ' Worked example: "12' 8/9''" gives 12 * 30.479 + 8/9 * 2.54, about 368.006
+                ' Worked example: "12' 8/9''" gives 12 * 30.48 + 8/9 * 2.54, about 368.018
                 ' cm.
                 For Each m As System.Text.RegularExpressions.Match In regex.Matches(text)
                     Dim str = m.Value
@@ -52,7 +52,7 @@ Public Class Linear
                     Dim factor = 2.54
                     ' Tokens without a double apostrophe count as feet. Both factors yield
                     ' centimetres, which matches the cm assignment below.
-                    If Not str.Contains("''") Then factor = 30.479
+                    If Not str.Contains("''") Then factor = 30.48
 
                     '1. Bruch nehmen und auswerten
                     Dim patternIn = "\(*\d+\/\d+\)*"
