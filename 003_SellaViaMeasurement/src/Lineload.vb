@@ -78,6 +78,8 @@ Public Class Lineload
                     Return String.Format("{0:0.###}", Me(unit))
                 Case "Pounds pro feet"
                     Return String.Format("{0:0.###}", Me(unit))
+                Case "Kilopounds per feet"
+                    Return String.Format("{0:0.###}", Me(unit))
                 Case Else
                     Return String.Format("{0}", Me(unit))
             End Select
