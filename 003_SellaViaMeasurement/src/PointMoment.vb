@@ -15,7 +15,7 @@ Public Class PointMoment
     Public Shared ReadOnly kNmm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("kNmm", "KilonewtonMillimeter", 1 / 1000)
     Public Shared ReadOnly kNcm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("kNcm", "KilonewtonZentimeter", 1 / 10000)
     Public Shared ReadOnly kNm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("kNm", "KilonewtonMeter", 1 / 1000 / 1000)
-    Public Shared ReadOnly MNcm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("MNcm", "MeganewtonZentimeter", 1 / 100000)
+    Public Shared ReadOnly MNcm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("MNcm", "MeganewtonZentimeter", 1 / 10000000)
     Public Shared ReadOnly MNm As MeasurementUnit(Of PointMoment) = New MeasurementUnit(Of PointMoment)("MNm", "MeganewtonMeter", 1 / 1000 / 1000 / 1000)
 
     ''' <summary>
