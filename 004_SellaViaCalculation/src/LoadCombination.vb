@@ -18,6 +18,7 @@ Public Class LoadCombination
     ''' or Add appends its results after the entries already held.
     ''' </summary>
     Private _CombinationsList As New StringCollection()
+    Private _FirstNewCombination As Integer
 
 
 #Region "Properties"
@@ -111,6 +112,7 @@ Public Class LoadCombination
     ''' <param name="L1IsDeadLoad">If True, only combinations containing the first load (L1) are kept.</param>
     Private Sub GetCombinations(ByVal Formular As String, ByVal L1IsDeadLoad As Boolean)
         m_Formular = Formular
+        _FirstNewCombination = _CombinationsList.Count
         'Abkürzungen aufheben
         _BaseFormular = Me.ExclamationMarkToPlus(Formular)
         _BaseFormular = Me.DoublePointToQuestionMark(_BaseFormular)
@@ -132,7 +134,7 @@ Public Class LoadCombination
     ''' </summary>
     Private Sub L1DeadLoad()
         ' Runs backwards so RemoveAt does not shift entries not yet checked.
-        For a As Integer = _CombinationsList.Count - 1 To 0 Step -1
+        For a As Integer = _CombinationsList.Count - 1 To _FirstNewCombination Step -1
             ' The lookahead keeps "L1" from matching inside "L10" or "L12".
             If Not Regex.IsMatch(_CombinationsList(a), "L1(?!\d)") Then
                 _CombinationsList.RemoveAt(a)
@@ -210,7 +212,7 @@ Public Class LoadCombination
     Protected Sub LiveLoadCombinations()
         Dim currCulture As CultureInfo = Application.CurrentCulture
         'Treffersuche
-        Dim r As New Regex(String.Format("(\d*(\{0}\d*)?\*)*((L\d*)|\((L\d*)(\+(L\d*))*\))(\?(\d*(\{0}\d*)?\*)*L\d*)+", currCulture.NumberFormat.CurrencyDecimalSeparator))
+        Dim r As New Regex(String.Format("(\d*(\{0}\d*)?\*)*((L\d*)|\((L\d*)(\+(L\d*))*\))(\?(\d*(\{0}\d*)?\*)*L\d*)+", currCulture.NumberFormat.NumberDecimalSeparator))
         _LiveLoadGroup = New StringCollection
         ' Each match is replaced by "[i]", where i is its index in _LiveLoadGroup. '|' groups get
         ' "{i}" below, so the two kinds of placeholder never collide.
