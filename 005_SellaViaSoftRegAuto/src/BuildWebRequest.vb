@@ -26,20 +26,25 @@ Public Class BuildWebRequest
         _requestData = $"agent={_GlobalEnvironment.Agent}&" & _
             $"guid={_UserData.GUID}&" & _
             $"request={_UserData.RequestCode}&" & _
-            $"email={_UserData.Email}&" & _
-            $"company={_UserData.Company}&" & _
-            $"gender={_UserData.Gender}&" & _
-            $"firstname={_UserData.Firstname}&" & _
-            $"lastname={_UserData.Lastname}&" & _
-            $"street={_UserData.Street}&" & _
-            $"postcode={_UserData.Postcode}&" & _
-            $"town={_UserData.Town}&" & _
-            $"country={_UserData.Country}&" & _
-            $"telephone={_UserData.Phone}&" & _
-            $"marketing={_UserData.Marketing}&" & _
-            $"os={_UserData.Os}&" & _
-            $"language={_UserData.Language}"
+            $"email={Enc(_UserData.Email)}&" & _
+            $"company={Enc(_UserData.Company)}&" & _
+            $"gender={Enc(_UserData.Gender)}&" & _
+            $"firstname={Enc(_UserData.Firstname)}&" & _
+            $"lastname={Enc(_UserData.Lastname)}&" & _
+            $"street={Enc(_UserData.Street)}&" & _
+            $"postcode={Enc(_UserData.Postcode)}&" & _
+            $"town={Enc(_UserData.Town)}&" & _
+            $"country={Enc(_UserData.Country)}&" & _
+            $"telephone={Enc(_UserData.Phone)}&" & _
+            $"marketing={Enc(_UserData.Marketing)}&" & _
+            $"os={Enc(_UserData.Os)}&" & _
+            $"language={Enc(_UserData.Language)}"
 
     End Sub
+
+    Private Shared Function Enc(ByVal value As Object) As String
+        If value Is Nothing Then Return String.Empty
+        Return Uri.EscapeDataString(value.ToString())
+    End Function
 
 End Class
