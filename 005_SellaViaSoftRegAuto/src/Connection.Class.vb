@@ -52,12 +52,13 @@ Public Class Connection
 
             Try
                 If My.Computer.Network.IsAvailable Then
-                    Dim PingSender As New Ping
+                    Using PingSender As New Ping
                     Dim PingReply As PingReply = PingSender.Send((New Uri(_UrlWebSerice).Host))
                     If PingReply.Status.Equals(IPStatus.Success) Then
                         value = True
                     ElseIf PingReply.Status.Equals(IPStatus.TimedOut) Then
                     End If
+                    End Using
                 End If
 
             Catch ex As InvalidOperationException
