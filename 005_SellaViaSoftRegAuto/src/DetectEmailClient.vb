@@ -29,16 +29,18 @@ Public Class DetectEmailClient
     Private Sub GetEmailClientNameFromRegistry()
         Dim Value As String = String.Empty
         Dim ValueClient As String = String.Empty
+        Dim root As RegistryKey = Nothing
 
         Try
             'Specify section mailto
-            Dim root As RegistryKey = Registry.ClassesRoot.OpenSubKey("mailto")
+            root = Registry.ClassesRoot.OpenSubKey("mailto")
             'If not found, then none eMail-Client is defined in registry
             If root Is Nothing OrElse root.GetValue("") Is Nothing Then
             Else
                 Try
                     ValueClient = root.GetValue("").ToString 'Get eMail-Client name
                     'We got eMail-Client name. Now we try to specify path to eMail-Client to be able to run it
+                    root.Close()
                     root = Registry.ClassesRoot.OpenSubKey("mailto\shell\open\command")
                     If Not root Is Nothing Then
                         Value = root.GetValue("").ToString
@@ -60,6 +62,10 @@ Public Class DetectEmailClient
         Catch ex As System.Exception
             If System.Diagnostics.Process.GetProcessesByName("devenv").Length > 0 Then
                 Debugger.Break()
+            End If
+        Finally
+            If root IsNot Nothing Then
+                root.Close()
             End If
         End Try
 
