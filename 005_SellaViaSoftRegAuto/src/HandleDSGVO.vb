@@ -134,8 +134,10 @@ Public Class HandleDSGVO
                 ' only failures such as opening the file. Passing a literal for the ByRef flag
                 ' discards it.
                 _data = HandleUserData.XMLDeSerialize(Of WebLinkData)(GetFilename_WebLinkList(), False)
+                If _data Is Nothing Then _data = New WebLinkData
 
             Catch ex As Exception
+                Logging.GetInstance().WriteLogEntry($"Try to read existing file WebLinkList.xml {ex.Message}", Logging.LogEntryType.Exception_)
                 If Debugger.IsAttached Then Debugger.Break()
             End Try
         End If
