@@ -224,6 +224,7 @@ Public Class HandleUserData
 
             If Not _log Is Nothing Then _log.WriteLogEntry($"XMLSerialize FileMode.create IsAdmin {IsAdministrator()} - file: {FileName}", Logging.LogEntryType.Info_)
 
+            _SuccessfullyWritten = False
             ' FileMode.Create truncates a file that survived the delete.
             Using stream As FileStream = New FileStream(FileName, FileMode.Create)
 
@@ -302,7 +303,7 @@ Public Class HandleUserData
     End Function
 
     ''' <summary>
-    ''' These flags are Shared across all calls and are only set to True inside XMLSerialize.
+    ''' These error flags are Shared across all calls and are only set to True inside XMLSerialize.
     ''' </summary>
     Private Shared _error_DirectoryNotFound As Boolean
     Public Shared ReadOnly Property Error_DirectoryNotFound() As Boolean
