@@ -238,6 +238,8 @@ Public Class InitAutoSoftReg
             Else
                 _log.WriteLogEntry("An errror occured during xmlDeSerializing. UserData is nothing.", Logging.LogEntryType.Error_, "")
 
+                Me.UserData = New UserData
+
                 AssignDefaultDataToUserData(_SoftReg)
 
                 HandleUserData.XMLSerialize(Me.UserData, _FileName_UserRegData, _log)
