@@ -105,7 +105,15 @@ Public Class Logging
         WriteLogEntry("Registration procedure finished", 3)
         Try
             Trace.Flush()
+            Dim _listener As TraceListener = Trace.Listeners("Dalnono Registration Agent")
             Trace.Listeners.Remove("Dalnono Registration Agent")
+            If _listener IsNot Nothing Then
+                _listener.Dispose()
+            End If
+            If _logfileStream IsNot Nothing Then
+                _logfileStream.Dispose()
+                _logfileStream = Nothing
+            End If
         Catch ex As Exception
             If Debugger.IsAttached Then
             End If
