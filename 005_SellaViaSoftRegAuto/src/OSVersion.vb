@@ -26,10 +26,13 @@ Public Class OSVersion
         Try
             ' An empty result makes FirstOrDefault return Nothing and the call throws, which lands
             ' in the general catch.
-            Dim searcher = New ManagementObjectSearcher("SELECT Caption, Version FROM Win32_OperatingSystem")
-            Dim os = searcher.[Get]().OfType(Of ManagementObject)()
-            _caption = If(os.FirstOrDefault().GetPropertyValue("Caption").ToString(), "Unknown")
-            _version = New Version((If(os.FirstOrDefault().GetPropertyValue("Version"), "0.0.0.0")).ToString())
+            Using searcher = New ManagementObjectSearcher("SELECT Caption, Version FROM Win32_OperatingSystem")
+                Using results = searcher.[Get]()
+                    Dim os = results.OfType(Of ManagementObject)()
+                    _caption = If(os.FirstOrDefault().GetPropertyValue("Caption").ToString(), "Unknown")
+                    _version = New Version((If(os.FirstOrDefault().GetPropertyValue("Version"), "0.0.0.0")).ToString())
+                End Using
+            End Using
         Catch ex As ManagementException
             IsError = True
             MessageBox.Show($"The WMI service was not started.{ Environment.NewLine}Therefore, no information about the operating system could be determined.",
