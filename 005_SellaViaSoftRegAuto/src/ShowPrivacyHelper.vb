@@ -31,9 +31,10 @@ Public Class ShowPrivacyHelper
                     BuildWebLinkList()
                 Else
                     Dim obj = New WebLinkList
-                    ' New Version throws if the stored text is Nothing or not a valid version
-                    ' string; nothing here catches it.
-                    Dim _VersionFromFile = New Version(obj.ReadFromFile())
+                    ' If the stored text is Nothing or not a valid version string, it is treated
+                    ' as older than the program so the list is rebuilt and rewritten.
+                    Dim _VersionFromFile As Version = Nothing
+                    If Not Version.TryParse(obj.ReadFromFile(), _VersionFromFile) Then _VersionFromFile = New Version(0, 0)
                     Dim _CurVersion = Assembly.GetExecutingAssembly.GetName().Version
                     Select Case _VersionFromFile.CompareTo(_CurVersion)
                         ' Stored list is older than the program: rebuild and rewrite the file.
