@@ -118,8 +118,11 @@ Public Class Webrequest
             ' string without marking an error.
             If My.Computer.Network.IsAvailable = True Then
                 newStream = hwrq.GetRequestStream()
-                newStream.Write(byte1, 0, byte1.Length)
-                newStream.Close()
+                Try
+                    newStream.Write(byte1, 0, byte1.Length)
+                Finally
+                    newStream.Close()
+                End Try
 
             End If
         Catch ex As WebException
@@ -183,9 +186,10 @@ Public Class Webrequest
                 _GlobalEnvironment.IsRequestingWebservice = False
                 responseData = WRequest(CommonData.WebserviceUrl, "POST", _postData)
 
-            End If
+            Else
+                _error_Webservice = True
 
-            _error_Webservice = True
+            End If
 
 
         Finally
