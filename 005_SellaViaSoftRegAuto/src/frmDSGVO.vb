@@ -74,12 +74,13 @@ Public Class frmDSGVO
                 Handles Me.MouseDown, PanelTop.MouseDown, LabelRevokeConsent.MouseDown, LabelIntro.MouseDown,
                     Panel1.MouseDown, LabelTextRegistration.MouseDown, LabelHeaderRegistration.MouseDown
 
-        ' e.X and e.Y are relative to the control that raised the event, not to the form.
+        ' e.X and e.Y are relative to the control that raised the event, not to the form, so the
+        ' offset is taken from the screen cursor and the form's corner.
         _MouseButton = e.Button
         Update()
         ' save current position of cursor
-        _CurrentPosition.X = e.X
-        _CurrentPosition.Y = e.Y
+        _CurrentPosition.X = Cursor.Position.X - Left
+        _CurrentPosition.Y = Cursor.Position.Y - Top
     End Sub
     ''' <summary>
     ''' Handle the behind of mousemove
