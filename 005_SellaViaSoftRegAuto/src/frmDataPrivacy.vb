@@ -29,8 +29,8 @@ Public Class frmDataPrivacy
         ' The press offset is kept so the window follows the cursor without jumping its corner
         ' onto it.
         With Me._CurrentPosition
-            .X = e.X
-            .Y = e.Y
+            .X = Cursor.Position.X - Me.Left
+            .Y = Cursor.Position.Y - Me.Top
         End With
     End Sub
 
