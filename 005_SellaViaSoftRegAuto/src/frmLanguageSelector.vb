@@ -71,14 +71,14 @@ Public Class frmLanguageSelector
     End Sub
 
     Private Sub Setlanguage(ByVal Culture As String)
-        ' ApplyResources on "$Me" can overwrite the form's size and location from resources, so
+        ' ApplyResources on "$this" can overwrite the form's size and location from resources, so
         ' both are saved here and put back after the switch.
         Dim location As Point = Me.Location
         Dim size As Size = Me.Size
         Try
             Dim cultureInfo As New CultureInfo(Culture)
             Dim resources As New ComponentResourceManager(Me.GetType)
-            resources.ApplyResources(Me, "$Me", cultureInfo)
+            resources.ApplyResources(Me, "$this", cultureInfo)
             ApplyRessourcesAllControls(Me, resources, cultureInfo)
         Catch ex As Exception
         End Try
