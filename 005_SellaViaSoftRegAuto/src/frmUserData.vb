@@ -210,7 +210,7 @@ Public Class frmUserData
         If (Screen.PrimaryScreen.Bounds.Height <= 768) Then
             btnDataPrivacy.Visible = False
         End If
-        Dim dpiXfl As Single = CreateGraphics().DpiX
+        Dim dpiXfl As Single = GetDpiX()
         Dim dpiX As Integer = CInt(dpiXfl)
         LabelDeviceDPI.Text = dpiX.ToString()
         ' This centres the form on the primary screen with integer division. A 1920 px screen and
@@ -243,8 +243,8 @@ Public Class frmUserData
     Private Sub OnMouseDown(Sender As Object, e As MouseEventArgs) Handles Me.MouseDown, panelBottom.MouseDown, panelTop.MouseDown, lblHeader_1.MouseDown, Panel_RequiredData.MouseDown
         _MouseButton = e.Button
         Update()
-        _CurrentPosition.X = e.X
-        _CurrentPosition.Y = e.Y
+        _CurrentPosition.X = Cursor.Position.X - Me.Left
+        _CurrentPosition.Y = Cursor.Position.Y - Me.Top
     End Sub
 
     <DebuggerStepThrough()> _
@@ -352,6 +352,7 @@ Public Class frmUserData
     Private Sub cboCountry_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboCountry.SelectedIndexChanged
         _CountryIndex = cboCountry.SelectedIndex
         ' Any change of country disables OK until Apply validates again.
+        If btnOk.Enabled Then btnApply.Enabled = True
         btnOk.Enabled = False
     End Sub
 
@@ -522,7 +523,7 @@ Public Class frmUserData
         EnableLanguages()
 
         RaiseEvent OnLanguageChanged(New EventArgs_String(Culture))
-        Dim dpiXfl As Double = CreateGraphics().DpiX
+        Dim dpiXfl As Double = GetDpiX()
 
         LabelDeviceDPI.Text = dpiXfl.ToString()
 
@@ -662,7 +663,7 @@ Public Class frmUserData
         Dim OffsetLocationFirstRow As Integer
         Dim OffsetLocationSecondRow As Integer
         Dim Workaround As Boolean
-        Dim dpiXfl As Double = CreateGraphics().DpiX
+        Dim dpiXfl As Double = GetDpiX()
 
         ' DPI bands: 120 to 139 puts the rows at y=10 and y=50, and 140 or more puts them at y=15
         ' and y=60. Below 120, for example at 96, nothing is moved.
@@ -717,13 +718,19 @@ Public Class frmUserData
             End If
         Next
 
-        Dim dpiXfl As Double = Me.CreateGraphics().DpiX
+        Dim dpiXfl As Double = GetDpiX()
         ' The height is scaled from 24 px at 96 DPI. At 144 DPI it is CInt(24 * 1.5) = 36.
         cboCountry.Height = CInt(24.0 * (dpiXfl / 96.0))
         cboCountry.AutoSize = False
 
         Me.Update()
     End Sub
+
+    Private Function GetDpiX() As Single
+        Using g As Graphics = CreateGraphics()
+            Return g.DpiX
+        End Using
+    End Function
 
     Private Sub RestoreTag(ctl_ As Control, Ctl_Name As String)
         For Each x In _list
