@@ -47,7 +47,7 @@ Public Class EMail
 
     Public Shared Sub Start(emailAddress As String, subject As String, body As String)
         Try
-            Diagnostics.Process.Start(String.Format("mailto:{0}?subject={1}&Body={2}", emailAddress, subject, body))
+            Diagnostics.Process.Start(String.Format("mailto:{0}?subject={1}&Body={2}", emailAddress, Uri.EscapeDataString(If(subject, String.Empty)), Uri.EscapeDataString(If(body, String.Empty))))
         Catch ex As System.ComponentModel.Win32Exception
             Msg_NoEmailClient()
         Catch ex As Exception

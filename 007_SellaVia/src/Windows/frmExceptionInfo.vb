@@ -142,7 +142,7 @@ Namespace ExceptionHandling
         End Property
 
         Private Sub lnkReport_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs)
-            EMail.Start(String.Empty, Application.ProductName & ": " & _Info.Message, Uri.EscapeDataString(_Info.ToString()))
+            EMail.Start(String.Empty, Application.ProductName & ": " & _Info.Message, _Info.ToString())
         End Sub
 
         Private Sub btnDebug_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDebug.Click
