@@ -423,6 +423,7 @@ Public Class PageFrame
         ' The row height is the printer's measured height of one line in millimetres, so rows
         ' match the printed font.
         _HeightRow = g.MeasureString("ABC", _Font).Height
+        g.Dispose()
         ' Int drops a partial row. Example: 241 mm of client height and 4.5 mm rows gives 53 rows.
         _RowsPage = Int(_ClientBounds.Height / _HeightRow)
     End Sub
@@ -497,7 +498,9 @@ Public Class PageFrame
         If IsPage() Then
             ' The line runs through the middle of the row.
             Dim t As Single = _ClientBounds.Top + (CSng(Row - _StartRow) * _HeightRow) + (0.5F * _HeightRow)
-            g.DrawLine(New Pen(Color.Black, 0.25), _ClientBounds.Left + x, t, _ClientBounds.Left + x + length, t)
+            Using pen = New Pen(Color.Black, 0.25)
+                g.DrawLine(pen, _ClientBounds.Left + x, t, _ClientBounds.Left + x + length, t)
+            End Using
             _Current.X = x + length
         End If
         If CrLf Then _Row += 1
@@ -536,7 +539,9 @@ Public Class PageFrame
             Dim t As Single = _ClientBounds.Top + (CSng(Row - _StartRow) * _HeightRow) + (0.5F * _HeightRow)
             ' This starts at the margin edge instead of the client left, so a full-length line
             ' spans the whole frame.
-            g.DrawLine(New Pen(Color.Black, 0.25), _Printer.Margins.Left + x, t, _Printer.Margins.Left + x + length, t)
+            Using pen = New Pen(Color.Black, 0.25)
+                g.DrawLine(pen, _Printer.Margins.Left + x, t, _Printer.Margins.Left + x + length, t)
+            End Using
             _Current.X = x + length
             g.Restore(saveState)
         End If
@@ -544,7 +549,7 @@ Public Class PageFrame
     End Sub
 
     Public Sub LineRowPage(ByVal g As Graphics, ByVal penWidth As Single, ByVal penDashStyle As DashStyle, ByVal penColor As Color)
-        LineRow(g, penWidth, penDashStyle, penColor, 0, _Printer.MarginBounds.Width, True)
+        LineRowPage(g, penWidth, penDashStyle, penColor, 0, _Printer.MarginBounds.Width, True)
     End Sub
 
     Public Sub LineRowPage(ByVal g As Graphics, ByVal penWidth As Single, ByVal penDashStyle As DashStyle, ByVal penColor As Color, ByVal x As Single, ByVal length As Single, ByVal CrLf As Boolean)
@@ -580,7 +585,9 @@ Public Class PageFrame
 
     Public Sub OutTextRowf(ByVal g As Graphics, ByVal Text As String, ByVal CrLf As Boolean, ByVal FontColor As Color)
         If IsPage() Then
-            _fString.Draw(Text, g, _Font, New SolidBrush(FontColor), _ClientBounds.Left, _ClientBounds.Top + (CSng(_Row - _StartRow) * _HeightRow))
+            Using brush As New SolidBrush(FontColor)
+                _fString.Draw(Text, g, _Font, brush, _ClientBounds.Left, _ClientBounds.Top + (CSng(_Row - _StartRow) * _HeightRow))
+            End Using
             _Current.X = _ClientBounds.Left + _fString.TextWidth
         End If
         If CrLf Then _Row += 1
@@ -592,16 +599,18 @@ Public Class PageFrame
 
     Public Sub OutTextRowf(ByVal g As Graphics, ByVal x As Single, ByVal Row As Integer, ByVal Text As String, ByVal CrLf As Boolean)
         If IsPage() Then
-            _fString.Draw(Text, g, _Font, Brushes.Black, x, _ClientBounds.Top + (CSng(_Row - _StartRow) * _HeightRow))
-            _Current.X = _ClientBounds.Left + _fString.TextWidth
+            _fString.Draw(Text, g, _Font, Brushes.Black, x, _ClientBounds.Top + (CSng(Row - _StartRow) * _HeightRow))
+            _Current.X = x + _fString.TextWidth
         End If
         If CrLf Then _Row += 1
     End Sub
 
     Public Sub OutTextRowf(ByVal g As Graphics, ByVal x As Single, ByVal Row As Integer, ByVal Text As String, ByVal CrLf As Boolean, ByVal FontColor As Color)
         If IsPage() Then
-            _fString.Draw(Text, g, _Font, New SolidBrush(FontColor), x, _ClientBounds.Top + (CSng(_Row - _StartRow) * _HeightRow))
-            _Current.X = _ClientBounds.Left + _fString.TextWidth
+            Using brush As New SolidBrush(FontColor)
+                _fString.Draw(Text, g, _Font, brush, x, _ClientBounds.Top + (CSng(Row - _StartRow) * _HeightRow))
+            End Using
+            _Current.X = x + _fString.TextWidth
         End If
         If CrLf Then _Row += 1
     End Sub
@@ -688,7 +697,7 @@ Public Class PageFrame
                 words = (From n In line Select s = n.ToString).ToArray
             End If
 
-            Dim currentLine As String = words(0)
+            Dim currentLine As String = If(words.Length > 0, words(0), String.Empty)
             For y As Integer = 1 To words.Length - 1
                 ' An empty currentLine always accepts the next word, so a word longer than
                 ' maxStringLength is placed alone on its line rather than being split. Lengths are
@@ -697,7 +706,7 @@ Public Class PageFrame
                     'String in currentLine übernehmen
                     If currentLine <> String.Empty AndAlso Threading.Thread.CurrentThread.CurrentCulture.Name <> "zh-CN" Then currentLine += " "
                     currentLine += words(y)
-                ElseIf GetPurText(currentLine).Length <= maxStringLength Then
+                Else
                     'die currentLine fertig ausgeben
                     OutTextRowf(g, String.Format(format, currentLine))
                     currentLine = String.Empty
@@ -771,10 +780,21 @@ Public Class PageFrame
         ' ignored until Restore.
         g.Transform = matT
         ' The fill is drawn before the outline so the outline stays on top.
-        If WaterMarkFillColor.HasValue Then g.FillPath(New SolidBrush(WaterMarkFillColor.Value), gPath)
+        If WaterMarkFillColor.HasValue Then
+            Using fillBrush As New SolidBrush(WaterMarkFillColor.Value)
+                g.FillPath(fillBrush, gPath)
+            End Using
+        End If
         g.DrawPath(pen, gPath)
 
         g.Restore(saveState)
+        pen.Dispose()
+        matR3.Dispose()
+        matR2.Dispose()
+        matR.Dispose()
+        matT.Dispose()
+        gPath.Dispose()
+        WMFont.Dispose()
     End Sub
 
     Public Sub NewPage()
@@ -825,15 +845,17 @@ Public Class PageFrame
             g.DrawImage(_LogoBitmap, recImage, 0, 0, _LogoBitmap.Width, _LogoBitmap.Height, GraphicsUnit.Pixel, ia)
             'Ende Einpassung des Logos
 
-            bmWidth = CSng(My.Resources.Imagine_Model_Make_Meldator.Width / My.Resources.Imagine_Model_Make_Meldator.HorizontalResolution * 25.4)
-            bmHeight = CSng(My.Resources.Imagine_Model_Make_Meldator.Height / My.Resources.Imagine_Model_Make_Meldator.VerticalResolution * 25.4)
+            Dim footerLogo = My.Resources.Imagine_Model_Make_Meldator
+            bmWidth = CSng(footerLogo.Width / footerLogo.HorizontalResolution * 25.4)
+            bmHeight = CSng(footerLogo.Height / footerLogo.VerticalResolution * 25.4)
             f = System.Math.Min((_Footer_LogoWidth - 2) / bmWidth, (_Footer_Height - 2) / bmHeight)
             bmWidth *= f
             bmHeight *= f
             Dim rImage2 As New Rectangle(CInt(r.Left + (_Footer_LogoWidth - bmWidth) / 2), CInt(r.Top + r.Height - _Footer_Height + (_Footer_Height - bmHeight) / 2), CInt(bmWidth), CInt(bmHeight))
             ' The same ImageAttributes is used here, so the gray setting applies to the footer
             ' logo as well.
-            g.DrawImage(My.Resources.Imagine_Model_Make_Meldator, rImage2, 0, 0, My.Resources.Imagine_Model_Make_Meldator.Width, My.Resources.Imagine_Model_Make_Meldator.Height, GraphicsUnit.Pixel, ia)
+            g.DrawImage(footerLogo, rImage2, 0, 0, footerLogo.Width, footerLogo.Height, GraphicsUnit.Pixel, ia)
+            footerLogo.Dispose()
 
             'äußeres Rechteck
             g.DrawRectangle(apen, _Printer.MarginBounds)
@@ -974,6 +996,9 @@ Public Class PageFrame
             g.RotateTransform(-90)
             g.DrawString(_TextDALNONO_LANLADEX & _Copyright, afont, Brushes.Black, 0, 0)
             g.Restore(state)
+            ia.Dispose()
+            afont.Dispose()
+            apen.Dispose()
         End If
     End Sub
 
@@ -998,7 +1023,7 @@ Public Class PageFrame
         ' The page base is kept and the row index is taken from Y; Y above the client top counts
         ' as row 1. Example: 40 per page, row 45, Y = top + 22 mm with 4.5 mm rows gives 40 + 4 +
         ' 1 = 45.
-        _Row = Int(_Row / _RowsPage) * _RowsPage + Int(Math.Max(0, Y - _ClientBounds.Top) / _HeightRow) + 1
+        _Row = ((_Row - 1) \ _RowsPage) * _RowsPage + Int(Math.Max(0, Y - _ClientBounds.Top) / _HeightRow) + 1
     End Sub
 
     Friend Sub SetCurrentX(ByVal x As Double)
