@@ -83,10 +83,12 @@ Public Class Print_PHYSICAL
         'PrintHeight      < Druckbereich Höhe in mm
         'PrintWidth       < Druckbereich Breite in mm
         '----------------------------------------------------------------------------------------
+        Dim g As Graphics = Nothing
+        Dim hDeviceContext As IntPtr = IntPtr.Zero
         Try
+            m_InvalidPrinterException = False
+            m_ExceptionMessage = String.Empty
             m_PrintDocument = PrintDoc
-            Dim g As Graphics
-            Dim hDeviceContext As IntPtr
             g = CreateMeasurementGraphics(PrintDoc.PrinterSettings)            ' Graphik Device für die Kalkulation 
             hDeviceContext = g.GetHdc()
 
@@ -113,6 +115,7 @@ Public Class Print_PHYSICAL
             ' The HDC is released before g is used again, because a Graphics object rejects its
             ' other calls while its HDC is held.
             g.ReleaseHdc(hDeviceContext)
+            hDeviceContext = IntPtr.Zero
 
             g.PageUnit = GraphicsUnit.Millimeter
             If PrintDoc.DefaultPageSettings.Landscape = False Then  '-------------------------------------------------------  PORTRAIT
@@ -134,9 +137,14 @@ Public Class Print_PHYSICAL
             End If
         Catch ex As Exception
             ' Errors are not rethrown, so callers must check InvalidPrinterException and
-            ' ExceptionMessage. The flag is only ever set to True.
+            ' ExceptionMessage. The flag is cleared at the start of each call.
             m_InvalidPrinterException = True
             m_ExceptionMessage = ex.Message
+        Finally
+            If g IsNot Nothing Then
+                If hDeviceContext <> IntPtr.Zero Then g.ReleaseHdc(hDeviceContext)
+                g.Dispose()
+            End If
         End Try
     End Sub
     Public Sub SetDefaultMarginBounds(ByRef PrintDoc As PrintDocument)
@@ -148,8 +156,10 @@ Public Class Print_PHYSICAL
     ''' paper size, so the Math.Min caps always return the first value.
     ''' </summary>
     Public Sub SetDefaultMarginBounds(ByRef PrintDoc As PrintDocument, ByVal Left As Single, ByVal Right As Single, ByVal Top As Single, ByVal Bottom As Single)
+        Dim g As Graphics = Nothing
         Try
-            Dim g As Graphics
+            m_InvalidPrinterException = False
+            m_ExceptionMessage = String.Empty
             m_PrintDocument = PrintDoc
             g = CreateMeasurementGraphics(PrintDoc.PrinterSettings)            ' Graphik Device für die Kalkulation 
 
@@ -183,6 +193,8 @@ Public Class Print_PHYSICAL
         Catch ex As Exception
             m_InvalidPrinterException = True
             m_ExceptionMessage = ex.Message
+        Finally
+            If g IsNot Nothing Then g.Dispose()
         End Try
     End Sub
 
