@@ -90,21 +90,29 @@ Public Class RTFText
                 Case "BOLD"
                     ' The style is added to the box font. Resetting SelectionFont afterwards keeps
                     ' the text that follows plain.
-                    _RTFBox.SelectionFont = New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Bold)
-                    _RTFBox.SelectedText = ETag
-                    _RTFBox.SelectionFont = _RTFBox.Font
+                    Using fnt As New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Bold)
+                        _RTFBox.SelectionFont = fnt
+                        _RTFBox.SelectedText = ETag
+                        _RTFBox.SelectionFont = _RTFBox.Font
+                    End Using
                 Case "UNL"
-                    _RTFBox.SelectionFont = New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Underline)
-                    _RTFBox.SelectedText = ETag
-                    _RTFBox.SelectionFont = _RTFBox.Font
+                    Using fnt As New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Underline)
+                        _RTFBox.SelectionFont = fnt
+                        _RTFBox.SelectedText = ETag
+                        _RTFBox.SelectionFont = _RTFBox.Font
+                    End Using
                 Case "ITA"
-                    _RTFBox.SelectionFont = New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Italic)
-                    _RTFBox.SelectedText = ETag
-                    _RTFBox.SelectionFont = _RTFBox.Font
+                    Using fnt As New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Italic)
+                        _RTFBox.SelectionFont = fnt
+                        _RTFBox.SelectedText = ETag
+                        _RTFBox.SelectionFont = _RTFBox.Font
+                    End Using
                 Case "STO"
-                    _RTFBox.SelectionFont = New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Strikeout)
-                    _RTFBox.SelectedText = ETag
-                    _RTFBox.SelectionFont = _RTFBox.Font
+                    Using fnt As New Font(_RTFBox.Font.Name, _RTFBox.Font.Size, _RTFBox.Font.Style Or FontStyle.Strikeout)
+                        _RTFBox.SelectionFont = fnt
+                        _RTFBox.SelectedText = ETag
+                        _RTFBox.SelectionFont = _RTFBox.Font
+                    End Using
                 Case Else
                     ' Unknown tags write their text without formatting.
                     _RTFBox.SelectedText = ETag
