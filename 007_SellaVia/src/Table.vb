@@ -54,6 +54,7 @@ Public Class Table
     Private _StringFormat As New StringFormat()                 ' Alignment
 
     Private _HeadColCombineList As New ArrayList
+    Private _HeadColCombineTaken As Single = 0                  ' Height Draw has taken from row 0
 
     Private _OptimizedForFax As Boolean = False
     Private _ColorBlackWhite As Boolean = False
@@ -100,10 +101,11 @@ Public Class Table
         End Get
         Set
             _RowHeight.Clear()
+            _HeadColCombineTaken = 0
             ' Rows is kept at 1 or more. The list is cleared first because ArrayList rejects a
             ' capacity below its current item count. Row heights are only rebuilt by Init.
             _Rows = Int(Math.Max(Value, 1))
-            _RowHeight.Capacity = Value
+            _RowHeight.Capacity = _Rows
         End Set
     End Property
     Public Property Cols As Integer
@@ -111,10 +113,14 @@ Public Class Table
             Return _Cols
         End Get
         Set
-            ' Cols is kept at 1 or more. The widths list is not cleared here; Init clears it
-            ' before it sets Cols.
+            ' Cols is kept at 1 or more. The widths list is not cleared here; it is cut or padded
+            ' with zero widths to the new count. Init clears it before it sets Cols.
             _Cols = Int(Math.Max(Value, 1))
-            _ColWidth.Capacity = Value
+            If _ColWidth.Count > _Cols Then _ColWidth.RemoveRange(_Cols, _ColWidth.Count - _Cols)
+            Do While _ColWidth.Count > 0 AndAlso _ColWidth.Count < _Cols
+                _ColWidth.Add(0.0F)
+            Loop
+            _ColWidth.Capacity = _Cols
         End Set
     End Property
     Public Property FixedRows As Integer
@@ -168,44 +174,45 @@ Public Class Table
     End Property
     ''' <summary>
     ''' Default property, so table(i) reads or writes the height of row i. Indexes at or past the
-    ''' list capacity read as 0, and writes there are ignored. Each write recomputes Height as the
+    ''' stored item count read as 0, and writes there are ignored. Each write recomputes Height as the
     ''' sum of all rows.
     ''' </summary>
     Default Public Property RowHeight(Index As Integer) As Single
         Get
-            If Index < _RowHeight.Capacity Then
+            If Index < _RowHeight.Count Then
                 Return CSng(_RowHeight.Item(Index))
             Else
                 Return 0
             End If
         End Get
         Set
-            If Index < _RowHeight.Capacity Then
+            If Index < _RowHeight.Count Then
                 _RowHeight.Item(Index) = Value
+                If Index = 0 Then _HeadColCombineTaken = 0
                 _Height = 0
-                For Idx As Integer = 0 To _RowHeight.Capacity - 1
+                For Idx As Integer = 0 To _RowHeight.Count - 1
                     _Height += CSng(_RowHeight.Item(Idx))
                 Next
             End If
         End Set
     End Property
     ''' <summary>
-    ''' Indexes at or past the list capacity read as 0, and writes there are ignored. Each write
+    ''' Indexes at or past the stored item count read as 0, and writes there are ignored. Each write
     ''' recomputes Width as the sum of all columns.
     ''' </summary>
     Public Property ColWidth(Index As Integer) As Single
         Get
-            If Index < _ColWidth.Capacity Then
+            If Index < _ColWidth.Count Then
                 Return CSng(_ColWidth.Item(Index))
             Else
                 Return 0
             End If
         End Get
         Set
-            If Index < _ColWidth.Capacity Then
+            If Index < _ColWidth.Count Then
                 _ColWidth.Item(Index) = Value
                 _Width = 0
-                For Idx As Integer = 0 To _ColWidth.Capacity - 1
+                For Idx As Integer = 0 To _ColWidth.Count - 1
                     _Width += CSng(_ColWidth.Item(Idx))
                 Next
             End If
@@ -310,8 +317,12 @@ Public Class Table
 
         If _HeadColCombineList.Count > 0 Then
             ' Row 0 gives up the band height so that band plus grid keep the table's total height.
-            ' The stored height of row 0 itself is reduced.
-            _RowHeight.Item(0) = CSng(_RowHeight.Item(0)) - _HeadColCombineHeight
+            ' The stored height of row 0 itself is reduced, once; a later Draw first gives back
+            ' what an earlier one took.
+            _RowHeight.Item(0) = CSng(_RowHeight.Item(0)) + _HeadColCombineTaken - _HeadColCombineHeight
+            _HeadColCombineTaken = _HeadColCombineHeight
+            Dim headBrush As New System.Drawing.SolidBrush(headColCombineColor)
+            Dim headFont As New Font(_Font.Name, _Font.Size, FontStyle.Bold)
             For iHeader As Integer = 0 To _HeadColCombineList.Count - 1
                 Dim headerCombine As TableHeaderColCombine = CType(_HeadColCombineList.Item(iHeader), TableHeaderColCombine)
 
@@ -329,12 +340,14 @@ Public Class Table
                 Next
                 ' Every band is drawn at the same Top, so all bands share one strip, and
                 ' overlapping ranges overdraw each other.
-                g.FillRectangle(New System.Drawing.SolidBrush(headColCombineColor), Left, Top, Width, _HeadColCombineHeight)
+                g.FillRectangle(headBrush, Left, Top, Width, _HeadColCombineHeight)
                 g.DrawRectangle(p, Left, Top, Width, _HeadColCombineHeight)
                 ' Band text is always bold. Its layout rectangle is one line width taller than the
                 ' band.
-                g.DrawString(headerCombine.Text, New Font(_Font.Name, _Font.Size, FontStyle.Bold), System.Drawing.Brushes.Black, New RectangleF(Left, Top, Width, _HeadColCombineHeight + _LineWidth), _StringFormat)
+                g.DrawString(headerCombine.Text, headFont, System.Drawing.Brushes.Black, New RectangleF(Left, Top, Width, _HeadColCombineHeight + _LineWidth), _StringFormat)
             Next
+            headBrush.Dispose()
+            headFont.Dispose()
 
             ' The grid starts below the band strip.
             Top += _HeadColCombineHeight
@@ -343,6 +356,7 @@ Public Class Table
         Dim TopFixed As Single = Top
         Dim HeightFixed As Single = 0
         Dim WidthFixed As Single = 0
+        Dim fixedBrush As New System.Drawing.SolidBrush(fixedColor)
 
         ' Total size of the fixed block, used to frame the fixed cells as groups instead of one
         ' frame per cell.
@@ -369,7 +383,7 @@ Public Class Table
                 ' between them. Group frames spanning the fixed rows are drawn only in the last
                 ' fixed row, after the fills above them, so no later fill covers them.
                 If col < _FixedCols Or row < _FixedRows Then
-                    g.FillRectangle(New System.Drawing.SolidBrush(fixedColor), Left, Top, CSng(_ColWidth.Item(col)), CSng(_RowHeight.Item(row)))
+                    g.FillRectangle(fixedBrush, Left, Top, CSng(_ColWidth.Item(col)), CSng(_RowHeight.Item(row)))
 
                     ' 1) Border fixed column of a fixed row
                     ' 2) Excluded first column
@@ -401,6 +415,8 @@ Public Class Table
                 End If
             Next
         Next
+        fixedBrush.Dispose()
+        p.Dispose()
     End Sub
 
     ''' <summary>
@@ -533,6 +549,7 @@ Public Class Table
         End If
         Dim selectPen As New System.Drawing.Pen(selectColor, 2 * _LineWidth)
         g.DrawRectangle(selectPen, _Left + 2 * _LineWidth, Top + 2 * _LineWidth, _Width - 4 * _LineWidth, CSng(_RowHeight.Item(Row)) - 4 * _LineWidth)
+        selectPen.Dispose()
     End Sub
 
     ''' <summary>
