@@ -469,17 +469,17 @@ Public Class vp_DimensionalAngle
 		_DL_Typ = Typ
 		_DL_TextAlign = TextAlign
 
-		Linie(0).SetValue(P0.X + BaseDistance + ML_Abst, 0, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, 0)
+		Linie(0).SetValue(P0.X + BaseDistance + ML_Abst, P0.Y, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, P0.Y)
 		Linie(0).Drive(P0, AngleStart)
 
-		Linie(1).SetValue(P0.X + BaseDistance + ML_Abst, 0, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, 0)
+		Linie(1).SetValue(P0.X + BaseDistance + ML_Abst, P0.Y, P0.X + BaseDistance + ML_Abst + ML_lo + ML_lu, P0.Y)
 		Linie(1).Drive(P0, AngleEnd)
 
 		' Ticks cross the witness lines at the arc radius, at 45°.
-		Linie(2).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, -ML_ls / 2)
+		Linie(2).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, P0.Y + ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, P0.Y - ML_ls / 2)
 		Linie(2).Drive(P0, AngleStart)
 
-		Linie(3).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, -ML_ls / 2)
+		Linie(3).SetValue(P0.X + BaseDistance + ML_Abst + ML_lo - ML_ls / 2, P0.Y + ML_ls / 2, P0.X + BaseDistance + ML_Abst + ML_lo + ML_ls / 2, P0.Y - ML_ls / 2)
 		Linie(3).Drive(P0, AngleEnd)
 
 		Dim Diff As Double
@@ -501,7 +501,7 @@ Public Class vp_DimensionalAngle
 		TextPunkt.X = P0.X + BaseDistance + ML_Abst + ML_lo + ML_AbMt
 		' The text point lies ML_AbMt beyond the arc radius, turned onto the bisector of both
 		' angles.
-		TextPunkt.Y = 0
+		TextPunkt.Y = P0.Y
 
 		TextWinkel = (AngleEnd + AngleStart) / 2
 		Call Geo.DrivePoint_DEG(TextPunkt, New PointF(P0.X, P0.Y), TextWinkel)
