@@ -30,7 +30,7 @@ Public Class Geo
         If Dux = 0 Then
             Return 0
         Else
-            Return Math.Acos((V1.X * V2.X + V1.Y * V2.Y) / Dux) / Math.PI * 180
+            Return Math.Acos(Math.Max(-1.0, Math.Min(1.0, (V1.X * V2.X + V1.Y * V2.Y) / Dux))) / Math.PI * 180
         End If
     End Function
 
@@ -169,6 +169,8 @@ Public Class Geo
                     End If
                     If v < 0 Or v > 1 Then Return Nothing
                 End If
+            Else
+                Return Nothing
             End If
         Catch
             ' Any exception in the calculation also yields Nothing.
