@@ -396,11 +396,11 @@ Public Class clsDXF
       PrintLine(m_FileNum, "31")
       PrintLine(m_FileNum, "0.0")
     End If
-    ' Group 50 is written only for angles above 0.01 degrees; otherwise the text keeps angle 0.
+    ' Group 50 is written only for angles more than 0.01 degrees from 0; otherwise the text keeps angle 0.
     ' The rotation of the insertion point above still uses Winkel as given.
-    If Winkel > 0.01 Then
+    If Abs(Winkel) > 0.01 Then
       PrintLine(m_FileNum, "50")
-      PrintLine(m_FileNum, Winkel)
+      PrintLine(m_FileNum, Str(Winkel))
     End If
     PrintLine(m_FileNum, "0")
 
@@ -614,9 +614,9 @@ Public Class clsDXF
     DXF_Line(DXF_LayerName, 0, mX(9), mY(9), mX(11), mY(11))
     DXF_Line(DXF_LayerName, 0, mX(10), mY(10), mX(12), mY(12))
     If winkel >= -4.7123889 And winkel < -1.5708 Or winkel <= 4.7123889 And winkel > 1.5708 Then
-      ' For leftward directions the text angle is 180 minus the direction in degrees, so the text
+      ' For leftward directions the text angle is the direction in degrees minus 180, so the text
       ' stays upright; a direction of 180° gives a text angle of 0°.
-      DXF_Text(DXF_LayerName, 0, mX(13), mY(13), DXF_BemassHohe * ML_Fakt, 1, 180 - (winkel * 180 / PI), mText)
+      DXF_Text(DXF_LayerName, 0, mX(13), mY(13), DXF_BemassHohe * ML_Fakt, 1, (winkel * 180 / PI) - 180, mText)
     Else
       ' Text height is DXF_BemassHohe × ML_Fakt. The text is centred (Kennung 1) on point 13, the
       ' midpoint of the dimension line offset by DXF_BemAbstand.
