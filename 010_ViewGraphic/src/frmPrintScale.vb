@@ -30,6 +30,7 @@ Public Class frmPrintScale
 
     Private Sub frmPrintScale_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         NUD_Scale.Value = m_Grafik.Viewport.PrintScale
+        cbox_blackwhite.Checked = m_Grafik.Viewport.ColorBlackWhite
     End Sub
 
     Private Sub Btn_ok_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Btn_ok.Click
