@@ -134,6 +134,10 @@ Public NotInheritable Class vp_Arc
         Geo.Mirror(Me.mMidAnglePoint, BasisPoint, Angle)
         Geo.Mirror(Me.mEndAnglePoint, BasisPoint, Angle)
 
+        Dim mSwap As vp_Point = Me.mStartAnglePoint
+        Me.mStartAnglePoint = Me.mEndAnglePoint
+        Me.mEndAnglePoint = mSwap
+
         Me.SetMinMax()
 
     End Sub
@@ -166,7 +170,7 @@ Public NotInheritable Class vp_Arc
         yMax = System.Math.Max(yMax, Me.mEndAnglePoint.Y)
 
         Me._Bounds.X = xMin
-        Me._Bounds.Y = yMin - Me._Radius
+        Me._Bounds.Y = yMin
 
         Me._Bounds.Height = yMax - yMin
         Me._Bounds.Width = xMax - xMin
