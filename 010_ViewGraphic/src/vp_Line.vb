@@ -134,7 +134,7 @@ Public NotInheritable Class vp_Line
         ' Da der Lotfußpunkt im Bereich der Strecke liegt, kann der
         ' orthogonale Abstand mittels Satz des Pythagoras berechnet
         ' werden. Als Ergebnis erhält man die kürzeste Entfernung.
-        If (System.Math.Sqrt(b ^ 2 - p ^ 2)) < maxAbstLine Then
+        If (System.Math.Sqrt(System.Math.Max(0.0, b ^ 2 - p ^ 2))) < maxAbstLine Then
             Return True
         Else
             Return False
