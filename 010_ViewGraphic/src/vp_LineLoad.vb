@@ -45,7 +45,7 @@ Public Class vp_LineLoad
         MyBase.Add(Me._DLText)
 
         If PLS <> 0.0 Then
-            ColCount = (MLenght / PLS) - 1
+            ColCount = Math.Max(1, CInt((MLenght / PLS) - 1))
         Else
             ColCount = 2
         End If
