@@ -102,6 +102,7 @@ Public NotInheritable Class vp_Picture
 			objG.Clear(m_BackColor)
 
 			Draw(objG)
+			objG.Dispose()
 
 			If Viewport.Cover IsNot Nothing Then Viewport.Cover.Refresh()
 		End If
