@@ -194,9 +194,10 @@ Public Class vp_Polygon
             objG.FillPolygon(GraphicsBrush, Points)
             objG.DrawPolygon(objPen, Points)
 
-            objPen.Dispose()
-            GraphicsBrush.Dispose()
         End If
+
+        objPen.Dispose()
+        GraphicsBrush.Dispose()
     End Sub
     Public Overrides Sub Move(ByVal dx As Double, ByVal dy As Double)
 
