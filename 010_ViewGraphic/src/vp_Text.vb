@@ -233,7 +233,9 @@
         End If
 
 
-        g.DrawString(_Text, _Font, New System.Drawing.SolidBrush(_Color), r)
+        Using TextBrush As New System.Drawing.SolidBrush(_Color)
+            g.DrawString(_Text, _Font, TextBrush, r)
+        End Using
         g.Restore(gstate)
 
     End Sub
