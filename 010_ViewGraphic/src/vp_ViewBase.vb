@@ -110,14 +110,18 @@
         Dim OldViewport As vp_Viewport = Viewport
         Viewport = Nothing
         Dim m As New System.IO.MemoryStream
-        Dim b As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
-        b.Serialize(m, Me)
-        m.Seek(0, System.IO.SeekOrigin.Begin)
-        Dim NewForm As vp_ViewBase = CType(b.Deserialize(m), vp_ViewBase)
-        ' Both objects get the original viewport back; the clone attaches through its own setter.
-        NewForm.Viewport = OldViewport
-        Viewport = OldViewport
-        m.Close()
+        Dim NewForm As vp_ViewBase = Nothing
+        Try
+            Dim b As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
+            b.Serialize(m, Me)
+            m.Seek(0, System.IO.SeekOrigin.Begin)
+            NewForm = CType(b.Deserialize(m), vp_ViewBase)
+            ' Both objects get the original viewport back; the clone attaches through its own setter.
+            NewForm.Viewport = OldViewport
+        Finally
+            Viewport = OldViewport
+            m.Close()
+        End Try
         Return NewForm
     End Function
 
