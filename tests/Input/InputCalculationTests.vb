@@ -126,4 +126,62 @@ Public Class InputCalculationTests
         ADFormularParser.Obj.Formular = ff
         Assert.Equal(ADFormularParser.Obj.Result, b.LoadCombi(0).Vz, 9)
     End Sub
+
+    ''' <summary>
+    ''' A position of the given geometry case, calculated; frmInput then redraws its sketch.
+    ''' </summary>
+    Private Sub CalculateCase(geoCase As Integer)
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Input.GeoCase = geoCase
+        s.Calculate()
+        Assert.True(s.Calculation.Ok)
+    End Sub
+
+    ''' <summary>
+    ''' The dimension lines of the sketch's cut: layer 4 the overview, layer 5 the detail
+    ''' (GraphicCUT.NewCase's order).
+    ''' </summary>
+    Private Function CutLines(layer As Integer) As IEnumerable(Of ViewGraphic.vp_Dimensional_Line)
+        Dim p = DirectCast(s.Graphic.Cut.Collection.Item(layer), ViewGraphic.vp_PartPicture)
+        Return Enumerable.Range(0, p.Collection.Count).Select(Function(i) p.Collection.Item(i)).OfType(Of ViewGraphic.vp_Dimensional_Line)().ToList()
+    End Function
+
+    <Fact>
+    Public Sub Case5_DetailSketchKeepsTheDhLine()
+        Try
+            CalculateCase(1)
+            Dim shownInCase1 As Integer = CutLines(5).Count(Function(l) l.Visible)
+            CalculateCase(5)
+            ' Case 5 lacks only the line to balustrade point 1; Dh and the two lines below it stay.
+            Assert.Equal(shownInCase1 - 1, CutLines(5).Count(Function(l) l.Visible))
+        Finally
+            s.Input.GeoCase = 1
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Case7_CutShowsNoDimensionLineWithoutGeometry()
+        Try
+            CalculateCase(7)
+            ' bD has no place in case 7; shown, it would be a line never laid out (empty bounds).
+            Assert.DoesNotContain(CutLines(4), Function(l) l.Visible AndAlso l.Bounds.Width = 0 AndAlso l.Bounds.Height = 0)
+        Finally
+            s.Input.GeoCase = 1
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Case5_SectionAnglePhiIsThatOfTheMajorPrincipalAxis()
+        Try
+            CalculateCase(5)
+            With s.Calculation.CalPolygon
+                Assert.NotEqual(0.0, .Ixy)
+                ' The second moment about the axis turned by PHI degrees is the larger principal moment.
+                Dim a As Double = .PHI * Math.PI / 180
+                Assert.Equal(1.0, (.Ix * Math.Cos(a) ^ 2 + .Iy * Math.Sin(a) ^ 2 - 2 * .Ixy * Math.Sin(a) * Math.Cos(a)) / .Iu, 9)
+            End With
+        Finally
+            s.Input.GeoCase = 1
+        End Try
+    End Sub
 End Class
