@@ -91,6 +91,24 @@ Public Class InputCalculationTests
     End Sub
 
     <Fact>
+    Public Sub StoredSplitSpan_SelectedAgain_KeepsItsSpans()
+        ' A position stored with a middle support: spans 150 and 250 of l 500 - 50 - 50. Selecting
+        ' it restores it into frmInput and recalculates (DataSelectedElementChanged).
+        Try
+            s.NewPosition(Data_Element.eNorm.DIN)
+            s.Calculate()
+            Dim stored As Data_Element = CType(s.Input.LocalData.Clone, Data_Element)
+            stored.GeoValue.lSpan.Clear()
+            stored.GeoValue.lSpan.AddRange({150.0, 250.0})
+            s.Input.RestoreData(stored)
+            s.Calculate()
+            Assert.Equal({150.0, 250.0}, s.Input.LocalData.GeoValue.lSpan.Cast(Of Double)())
+        Finally
+            s.Enter("neLSpan", 0)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SpansLongerThanTheBalcony_AreRejectedWithTheCodesMessage()
         s.NewPosition(Data_Element.eNorm.DIN)
         s.Enter("neL", 300)
