@@ -188,6 +188,42 @@ Public Class ProjectDataTests
     End Sub
 
     <Fact>
+    Public Sub CaptionOfAComponentLeftForAPositionStaysWithTheComponent()
+        FillProject()
+        Dim wProject As New frmProject
+        Dim wComponent As New frmComponent
+        _Forms.AddRange({wProject, wComponent})
+        wProject.Display(_Data)
+        wComponent.Display(_Data)
+        ' as frmMain._Data_SelectedElementTypeChanged, with wProject in place of wInput
+        Dim handler = Sub(s As Object, e As EventArgs)
+                          If TypeOf _Data.SelectedElement Is StructureComponent Then
+                              _Data.ActivateForm(wComponent)
+                          Else
+                              _Data.ActivateForm(wProject)
+                          End If
+                      End Sub
+        AddHandler _Data.SelectedElementTypeChanged, handler
+        Try
+            Dim wProjectExplorer As frmProjectExplorer = Explorer(_Data)
+            _Forms.Add(wProjectExplorer)
+            Dim tree As TreeView = wProjectExplorer.Controls.OfType(Of TreeView).Single
+            Dim og As TreeNode = tree.Nodes(0).Nodes(1).Nodes(1)
+            tree.SelectedNode = og
+            Dim caption As Control = wComponent.Controls.Find("txtCaption", True).Single
+            Assert.Equal("OG", caption.Text)
+            Assert.True(caption.Focus())
+            ' a position is selected while the caption has the focus, then the focus moves on
+            tree.SelectedNode = og.Nodes(0)
+            wProject.Controls.Find("Project_Num", True).Single.Focus()
+            Application.DoEvents()
+            Assert.Equal("Pos 3", _Data.SelectedElement.Text)
+        Finally
+            RemoveHandler _Data.SelectedElementTypeChanged, handler
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ProjectDataEditedInFrmProjectIsSaved()
         FillProject()
         _Data.FileName = TempFile(".BRA")
