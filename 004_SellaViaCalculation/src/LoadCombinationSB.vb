@@ -167,7 +167,7 @@ Public Class LoadCombinationSB
     Protected Sub LiveLoadCombinations()
         Dim currCulture As CultureInfo = Application.CurrentCulture
         'Treffersuche
-        Dim r As New Regex(String.Format("(\d*(\{0}\d*)?\*)?L\d*(\?(\d*(\{0}\d*)?\*)?L\d*)+", currCulture.NumberFormat.CurrencyDecimalSeparator))
+        Dim r As New Regex(String.Format("(\d*(\{0}\d*)?\*)?L\d*(\?(\d*(\{0}\d*)?\*)?L\d*)+", currCulture.NumberFormat.NumberDecimalSeparator))
         _LiveLoadGroup = New StringCollection
         _BaseFormular = r.Replace(_BaseFormular, New MatchEvaluator(AddressOf Me.QuestionMarksToCombinationsProc))
         'Alternativgruppen
