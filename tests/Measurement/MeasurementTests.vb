@@ -21,7 +21,17 @@ Public Class MeasurementTests
         Assert.Equal(0.25, Linear.Parse("25 cm")(Linear.m), 9)
         Assert.Equal(12.5, Pointload.Parse("12.5kN")(Pointload.kN), 9)
         ' feet-and-inch text goes through Linear's own reader
-        Assert.Equal(30.479 + 2.54 * 6, Linear.Parse("1' 6''")(Linear.cm), 6)
+        Assert.Equal(30.48 + 2.54 * 6, Linear.Parse("1' 6''")(Linear.cm), 6)
+    End Sub
+
+    <Fact>
+    Public Sub ParseReadsFeetAndInchesWithoutASpace()
+        Assert.Equal(12 * 30.48 + 8 * 2.54, Linear.Parse("12'8''")(Linear.cm), 6)
+    End Sub
+
+    <Fact>
+    Public Sub MeganewtonCentimetreIsTenKilonewtonMetres()
+        Assert.Equal(10, PointMoment.Create(1, PointMoment.MNcm)(PointMoment.kNm), 9)
     End Sub
 
     <Fact>
