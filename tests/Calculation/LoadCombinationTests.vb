@@ -42,6 +42,34 @@ Public Class LoadCombinationTests
     End Sub
 
     <Fact>
+    Public Sub DeadLoadFilterKeepsTheCombinationsAddedBefore()
+        Dim lc As New LoadCombination()
+        lc.Add("L2")
+        Assert.Equal({"L2", "L1", "L1+L3"}, ToArray(lc.Add("L1?L3", True)))
+        Dim sb As New LoadCombinationSB()
+        sb.Add("L2")
+        Assert.Equal({"L2", "L1", "L1+L3"}, ToArray(sb.Add("L1?L3", True)))
+    End Sub
+
+    ''' <summary>
+    ''' Factors are written with the number format; the currency separator may differ from it.
+    ''' </summary>
+    <Fact>
+    Public Sub FactorOfAnOptionalGroupIsReadWhole()
+        Dim culture As New Globalization.CultureInfo("en-GB")
+        culture.NumberFormat.CurrencyDecimalSeparator = ","
+        Dim before = System.Windows.Forms.Application.CurrentCulture
+        System.Windows.Forms.Application.CurrentCulture = culture
+        Try
+            Dim expected = {"0", "1.5*L2", "1.5*L2+L3", "L3"}
+            Assert.Equal(expected, ToArray(New LoadCombination("1.5*L2?L3").CombinationsList))
+            Assert.Equal(expected, ToArray(New LoadCombinationSB("1.5*L2?L3").CombinationsList))
+        Finally
+            System.Windows.Forms.Application.CurrentCulture = before
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ObjectTreeHoldsItsLoadCombination()
         Dim combination As New ASFrame.Calculation.LoadCombination()
         combination.SubLoadCaseTerms.Add(combination.CreateNewLoadCaseTerm(1, ASFrame.Calculation.ELoadCaseType.DeadLoad, 1.35))
