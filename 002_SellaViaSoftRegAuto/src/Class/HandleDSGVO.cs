@@ -135,9 +135,11 @@ namespace SellaVia.SoftReg.Auto.Class
         {
           bool _DidFail;
           _DataWebLink_ = (WebLinkData)HandleUserData.XMLDeSerialize<WebLinkData>(GetFilename_WebLinkList(), out _DidFail);
+          if (_DataWebLink_ == null) _DataWebLink_ = new WebLinkData();
         }
-        catch (Exception)
+        catch (Exception ex)
         {
+          Logging.GetInstance().WriteLogEntry("Try to read existing file WebLinkList.xml " + ex.Message, Logging.LogEntryType.Exception_, string.Empty);
           if (Debugger.IsAttached) Debugger.Break();
         }
       }
