@@ -46,6 +46,19 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub AnUnreadableUserRegDatIsWrittenAnewWithDefaults()
+        Dim before As Byte() = If(IO.File.Exists(HandleUserData.GetFileName_UserReg_Dat()), IO.File.ReadAllBytes(HandleUserData.GetFileName_UserReg_Dat()), Nothing)
+        IO.File.WriteAllText(HandleUserData.GetFileName_UserReg_Dat(), "not xml")
+        Using dialogs As New ModalDialogs()
+            Using init As New InitAutoSoftReg(_softReg, "BRA", New List(Of String))
+                Assert.Equal(_softReg.Requestkey, init.UserData.RequestCode)
+            End Using
+        End Using
+        Assert.True(ValidatingRegEx.TestGUID(CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData).GUID))
+        If before Is Nothing Then IO.File.Delete(HandleUserData.GetFileName_UserReg_Dat()) Else IO.File.WriteAllBytes(HandleUserData.GetFileName_UserReg_Dat(), before)
+    End Sub
+
+    <Fact>
     Public Sub RegistrationAndUserDataAreLaidOutAsTheExampleOpensThem()
         Dim problems As New List(Of String)
         Dim userDataShown = 0
@@ -127,6 +140,27 @@ Public Class RegistrationTests
         Assert.True(handler.DataDSGVO.IsConsentMarketing)
         Assert.False(handler.DataDSGVO.IsConsentInformation)
         Assert.True(handler.DataDSGVO.IsDSGVOFormClosedViaAcceptedButton)
+    End Sub
+
+    <Fact>
+    Public Sub AnUnreadableWebLinkListReadsAsAnEmptyList()
+        Dim before As Byte() = If(IO.File.Exists(HandleDSGVO.GetFilename_WebLinkList()), IO.File.ReadAllBytes(HandleDSGVO.GetFilename_WebLinkList()), Nothing)
+        IO.File.WriteAllText(HandleDSGVO.GetFilename_WebLinkList(), "not xml")
+        Dim list As New WebLinkList
+        list.ReadFromFile()
+        Assert.Empty(list.ListWebLinks)
+        If before Is Nothing Then IO.File.Delete(HandleDSGVO.GetFilename_WebLinkList()) Else IO.File.WriteAllBytes(HandleDSGVO.GetFilename_WebLinkList(), before)
+    End Sub
+
+    <Fact>
+    Public Sub RequestDataKeepsTheUsersAmpersandAndPlusThroughFormDecoding()
+        Dim user = NewUser()
+        user.Company = "Mueller & Sons"
+        user.Email = "max+reg@example.com"
+        Dim fields = New BuildWebRequest(user).RequestData.Split("&"c).Select(Function(f) f.Split("="c)).
+            ToDictionary(Function(f) f(0), Function(f) Uri.UnescapeDataString(String.Join("=", f.Skip(1)).Replace("+", " ")))
+        Assert.Equal(user.Company, fields("company"))
+        Assert.Equal(user.Email, fields("email"))
     End Sub
 
     <Fact>
