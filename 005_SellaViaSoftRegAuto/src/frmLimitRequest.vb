@@ -67,8 +67,8 @@ Public Class frmLimitRequest
     Private Sub OnMouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown, lblTop.MouseDown
         _MouseButton = e.Button
         Update()
-        _CurrentPosition.X = e.X
-        _CurrentPosition.Y = e.Y
+        _CurrentPosition.X = Cursor.Position.X - Left
+        _CurrentPosition.Y = Cursor.Position.Y - Top
     End Sub
 
     <System.Diagnostics.DebuggerStepThrough()>

@@ -1919,8 +1919,8 @@ Partial Public Class frmRegistration
 #Region "Set position of Form "
   <System.Diagnostics.DebuggerStepThrough()>
   Private Sub OnMouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panelTop.MouseDown, Me.MouseDown, lblHeader_1.MouseDown
-    ' Dragging is off when shown from the splash screen. The offset inside the pressed control is
-    ' stored, and the form goes to cursor minus offset. Example: cursor (500, 300) with offset
+    ' Dragging is off when shown from the splash screen. The cursor's offset from the form's corner
+    ' is stored, and the form goes to cursor minus offset. Example: cursor (500, 300) with offset
     ' (20, 10) gives Left 480, Top 290.
     If Me._CalledFromSplash Then ' 1768
       'Empty
@@ -1928,8 +1928,8 @@ Partial Public Class frmRegistration
       _MouseButton = e.Button
       Me.Update()
       With _CurrentPosition
-        .X = e.X
-        .Y = e.Y
+        .X = Cursor.Position.X - Me.Left
+        .Y = Cursor.Position.Y - Me.Top
       End With
     End If
   End Sub
