@@ -505,15 +505,17 @@ Public Class frmUserData
         ' combos are refilled.
         WroteDataToUserData()
         ' An exception while reapplying resources is swallowed, so the texts can stay in the
-        ' previous language.
+        ' previous language. "$this" also carries the form's ClientSize, so the size is kept.
+        Dim formSize As Size = Me.Size
         Try
             Dim newCulture As New System.Globalization.CultureInfo(Culture)
             Dim res As New System.ComponentModel.ComponentResourceManager(Me.GetType())
-            res.ApplyResources(Me, "$Me", newCulture)
+            res.ApplyResources(Me, "$this", newCulture)
             ApplyRessourcesAllControls(Me, res, newCulture)
         Catch ex As Exception
             'Do Nothing
         End Try
+        Me.Size = formSize
 
         System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo(Culture)
         System.Threading.Thread.CurrentThread.CurrentUICulture = New System.Globalization.CultureInfo(Culture)
