@@ -118,6 +118,25 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub UserDataCountryChangedAfterApplyIsAppliedAgainAndSaved()
+        IO.File.Delete(HandleUserData.GetFileName_UserReg_Dat())
+        Using dialogs As New ModalDialogs()
+            Using frm As New frmUserData(New UserData, New UserDataEx, New FindLanguage().Result)
+                frm.Show()
+                ModalDialogs.Find(Of TextBox)(frm, "txtval_Email").Text = "max.mustermann@example.com"
+                ModalDialogs.Find(Of Button)(frm, "btnApply").PerformClick()
+                ModalDialogs.Find(Of ComboBox)(frm, "cboCountry").SelectedIndex = 1
+
+                Assert.True(ModalDialogs.Find(Of Button)(frm, "btnApply").Enabled)
+                ModalDialogs.Find(Of Button)(frm, "btnApply").PerformClick()
+                ModalDialogs.Find(Of Button)(frm, "btnOk").PerformClick()
+            End Using
+        End Using
+
+        Assert.Equal("AE", CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData).Country)
+    End Sub
+
+    <Fact>
     Public Sub DsgvoConsentIsSavedAndReadBack()
         Dim consent As New DSGVO_Data
         Using dialogs As New ModalDialogs(Function(f)
