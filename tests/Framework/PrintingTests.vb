@@ -111,4 +111,92 @@ Public Class PrintingTests
             Assert.Equal(0, DarkPixels(bmp, New Rectangle(112, 52, 46, 16)))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TableWithAHeaderBandKeepsItsFirstRowOnEveryDraw()
+        Dim table As New Table
+        table.Init(10, 10, 200, 100, 4, 5)
+        table.AddHeadColCombine(1, 2, "Band")
+        Using bmp As New Bitmap(240, 130), g As Graphics = Graphics.FromImage(bmp)
+            ' repaint, preview and print each draw the table again
+            table.Draw(g)
+            Dim FirstRow As Single = table(0)
+            table.Draw(g)
+            Assert.Equal(FirstRow, table(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TableDrawsAfterItsColumnCountChanges()
+        Dim table As New Table
+        table.Init(10, 10, 200, 100, 4, 5)
+        Using bmp As New Bitmap(240, 130), g As Graphics = Graphics.FromImage(bmp)
+            table.Cols = 3
+            table.Draw(g)
+            table.Cols = 5
+            table.Draw(g)
+        End Using
+        Assert.Equal(50.0F, table.ColWidth(2))
+    End Sub
+
+    ''' <summary>
+    ''' Page 1 of an A4 page frame; rows are written on a millimetre graphics.
+    ''' </summary>
+    Private Shared Function FirstPage() As PageFrame
+        Dim frame As New PageFrame
+        frame.Init(A4Printer(), New Font("Arial", 10))
+        frame.Page = 1
+        Return frame
+    End Function
+
+    Private Shared Sub WriteRows(Write As Action(Of Graphics))
+        Using bmp As New Bitmap(10, 10), g As Graphics = Graphics.FromImage(bmp)
+            g.PageUnit = GraphicsUnit.Millimeter
+            Write(g)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MultiRowTextKeepsTheWordsAfterAWordLongerThanALine()
+        Dim frame As PageFrame = FirstPage()
+        ' the long word alone on row 1, then "and more" on row 2
+        WriteRows(Sub(g) frame.OutTextMultiRowf(g, New String("x"c, 300) & " and more"))
+        Assert.Equal(3, frame.Row)
+    End Sub
+
+    <Fact>
+    Public Sub MultiRowTextWritesAnEmptyLineInChinese()
+        Dim frame As PageFrame = FirstPage()
+        Dim Culture As System.Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("zh-CN")
+        Try
+            WriteRows(Sub(g) frame.OutTextMultiRowf(g, "A" & vbCrLf & vbCrLf & "B"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Assert.Equal(4, frame.Row)
+    End Sub
+
+    <Fact>
+    Public Sub FormattedTextAtTheCurrentXEndsBehindIt()
+        Dim frame As PageFrame = FirstPage()
+        Dim X As Single
+        ' as the result pages append a suffix to a caption
+        WriteRows(Sub(g)
+                      frame.OutTextRowf(g, "</UNL/Internal forces/>", False)
+                      X = frame.Current.X
+                      frame.OutTextRowf(g, X, frame.Row, " (2)", False)
+                  End Sub)
+        Assert.True(frame.Current.X > X, String.Format("{0} ends at {1}", X, frame.Current.X))
+    End Sub
+
+    <Fact>
+    Public Sub RowAfterAnImageInTheLastRowOfAPageStaysOnThatPage()
+        Dim frame As PageFrame = FirstPage()
+        Dim RowsPage As Integer = CInt(Int(frame.ClientBound.Height / frame.HeightRow))
+        frame.Row = RowsPage
+        ' an image that ends inside the last row of page 1
+        frame.SetRowAtCurrentY(frame.Current.Y - frame.HeightRow / 2)
+        Assert.Equal(RowsPage, frame.Row)
+    End Sub
 End Class
