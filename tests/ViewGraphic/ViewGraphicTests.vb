@@ -148,6 +148,25 @@ Public Class ViewGraphicTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub DxfTextAngleIsWrittenWithAPointUnderAGermanCulture()
+        Dim old = Threading.Thread.CurrentThread.CurrentCulture
+        Dim file = IO.Path.GetTempFileName()
+        Try
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+            Dim s As New Sketch
+            ' a sloped dimension: its number 1118 is turned by atan(1/2) = 26.565 degrees
+            s.DimL.SetValue(0, 0, 1000, 500, "L")
+            s.Picture.DXF(file)
+            Dim lines = IO.File.ReadAllLines(file).Select(Function(l) l.Trim()).ToArray()
+            Dim angle = lines(Array.IndexOf(lines, "50", Array.IndexOf(lines, "1118")) + 1)
+            Assert.Equal(26.565, Double.Parse(angle, Globalization.CultureInfo.InvariantCulture), 3)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = old
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
     Private Shared Function Find(Of T As Control)(parent As Control, Optional name As String = Nothing) As T
         For Each c As Control In parent.Controls
             If TypeOf c Is T AndAlso (name Is Nothing OrElse c.Name = name) Then Return CType(c, T)
@@ -217,6 +236,18 @@ Public Class ViewGraphicTests
             s.Picture.Print(printer, g)
         End Using
         Assert.Equal(50.0, s.Line.EndPoint.XDraw - s.Line.StartPoint.XDraw, 3)
+    End Sub
+
+    <Fact>
+    Public Sub PrintScaleDialogKeepsTheBlackWhiteSetting()
+        Dim s As New Sketch
+        s.Picture.Viewport.ColorBlackWhite = True
+        Dim printer As New SellaVia.Print_PHYSICAL
+        printer.PrintDocument = New Printing.PrintDocument
+        Dim dlg As New frmPrintScale
+        AddHandler dlg.Shown, Sub() Find(Of Button)(dlg, "Btn_ok").PerformClick()
+        Assert.Equal(DialogResult.OK, dlg.Display(s.Picture, printer))
+        Assert.True(s.Picture.Viewport.ColorBlackWhite)
     End Sub
 
 End Class
