@@ -18,7 +18,7 @@ Public Class LoadCombinationSB
     ''' <summary>
     ''' Index of the first combination added by the current GetCombinations call.
     ''' </summary>
-    Private _FirstNewIndex As Integer
+    Private _FirstNewCombination As Integer
     ''' <summary>
     ''' Never cleared by GetCombinations; Add appends to the existing results.
     ''' </summary>
@@ -89,7 +89,7 @@ Public Class LoadCombinationSB
     ''' <param name="L1IsDeadLoad">If True, only combinations containing the first load L1 are kept.</param>
     Private Sub GetCombinations(ByVal Formular As String, ByVal L1IsDeadLoad As Boolean)
         _Formular = Formular
-        _FirstNewIndex = _CombinationsList.Count
+        _FirstNewCombination = _CombinationsList.Count
         'Abkürzungen aufheben
         _BaseFormular = Me.ExclamationMarkToPlus(Formular)
         _BaseFormular = Me.DoublePointToQuestionMark(_BaseFormular)
@@ -107,7 +107,7 @@ Public Class LoadCombinationSB
 
     Private Sub L1DeadLoad()
         ' Backwards, so RemoveAt leaves unchecked indexes in place.
-        For a As Integer = _CombinationsList.Count - 1 To _FirstNewIndex Step -1
+        For a As Integer = _CombinationsList.Count - 1 To _FirstNewCombination Step -1
             ' "(?!\d)" excludes L10, L11 and so on.
             If Not Regex.IsMatch(_CombinationsList(a), "L1(?!\d)") Then
                 _CombinationsList.RemoveAt(a)
