@@ -47,15 +47,29 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub AnUnreadableUserRegDatIsWrittenAnewWithDefaults()
-        Dim before As Byte() = If(IO.File.Exists(HandleUserData.GetFileName_UserReg_Dat()), IO.File.ReadAllBytes(HandleUserData.GetFileName_UserReg_Dat()), Nothing)
-        IO.File.WriteAllText(HandleUserData.GetFileName_UserReg_Dat(), "not xml")
-        Using dialogs As New ModalDialogs()
-            Using init As New InitAutoSoftReg(_softReg, "BRA", New List(Of String))
-                Assert.Equal(_softReg.Requestkey, init.UserData.RequestCode)
-            End Using
-        End Using
-        Assert.True(ValidatingRegEx.TestGUID(CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData).GUID))
-        If before Is Nothing Then IO.File.Delete(HandleUserData.GetFileName_UserReg_Dat()) Else IO.File.WriteAllBytes(HandleUserData.GetFileName_UserReg_Dat(), before)
+        WhileUnreadable(HandleUserData.GetFileName_UserReg_Dat(),
+            Sub()
+                Using dialogs As New ModalDialogs()
+                    Using init As New InitAutoSoftReg(_softReg, "BRA", New List(Of String))
+                        Assert.Equal(_softReg.Requestkey, init.UserData.RequestCode)
+                    End Using
+                End Using
+                Assert.True(ValidatingRegEx.TestGUID(CType(HandleUserData.XMLDeSerialize(Of UserData)(HandleUserData.GetFileName_UserReg_Dat()), UserData).GUID))
+            End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Runs read with the file spoilt, then puts the file back as it was, so the next test finds
+    ''' the state it expects.
+    ''' </summary>
+    Private Shared Sub WhileUnreadable(file As String, read As Action)
+        Dim before As Byte() = If(IO.File.Exists(file), IO.File.ReadAllBytes(file), Nothing)
+        IO.File.WriteAllText(file, "not xml")
+        Try
+            read()
+        Finally
+            If before Is Nothing Then IO.File.Delete(file) Else IO.File.WriteAllBytes(file, before)
+        End Try
     End Sub
 
     <Fact>
@@ -163,12 +177,12 @@ Public Class RegistrationTests
 
     <Fact>
     Public Sub AnUnreadableWebLinkListReadsAsAnEmptyList()
-        Dim before As Byte() = If(IO.File.Exists(HandleDSGVO.GetFilename_WebLinkList()), IO.File.ReadAllBytes(HandleDSGVO.GetFilename_WebLinkList()), Nothing)
-        IO.File.WriteAllText(HandleDSGVO.GetFilename_WebLinkList(), "not xml")
-        Dim list As New WebLinkList
-        list.ReadFromFile()
-        Assert.Empty(list.ListWebLinks)
-        If before Is Nothing Then IO.File.Delete(HandleDSGVO.GetFilename_WebLinkList()) Else IO.File.WriteAllBytes(HandleDSGVO.GetFilename_WebLinkList(), before)
+        WhileUnreadable(HandleDSGVO.GetFilename_WebLinkList(),
+            Sub()
+                Dim list As New WebLinkList
+                list.ReadFromFile()
+                Assert.Empty(list.ListWebLinks)
+            End Sub)
     End Sub
 
     <Fact>
