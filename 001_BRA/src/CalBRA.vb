@@ -1200,24 +1200,25 @@ Public Class CalBRA
                 _maxVz = Math.Max(_maxVz, Math.Abs(_Bearing(iB).LoadCombi(il).Vz))
             Next
         Next
-        ' A negative D is reported but does not fail the design while BRAPlus is active. The
-        ' message for D above zul_FDRd is raised only when no negative D occurred, though des is
-        ' cleared in both cases.
+        ' A negative D is reported but does not fail the design while BRAPlus is active. D above
+        ' zul_FDRd is checked as well and always fails it.
         If negD < 0 OrElse _D > R(ii - 1).zul_FDRd Then
-            des = False
             If negD < 0 Then
                 _msgList.SetError(_DataElement.BRA.Marking + " : " + _msgText(8), 1120) 'Druck in der Befestigung!
-                If BRAPlus.Obj.Active Then des = True
-            Else
+                If Not BRAPlus.Obj.Active Then des = False
+            End If
+            If _D > R(ii - 1).zul_FDRd Then
                 _msgList.SetError(_DataElement.BRA.Marking + " : " + _msgText(9), 1125) 'Zug in der Befestigung!
+                des = False
             End If
         End If
-        ' A positive Z only gives a warning and leaves des unchanged. Whenever posZ is positive,
-        ' the Z_Rd error branch is not taken, even if the magnitude of Z exceeds Z_Rd.
+        ' A positive Z only gives a warning and leaves des unchanged. A magnitude of Z above Z_Rd
+        ' fails the design, also when posZ is positive.
         If posZ > 0 OrElse Math.Abs(_Z) > R(ii - 1).Z_Rd Then
             If posZ > 0 Then
                 _msgList.SetWarning(_msgText(10) + "(Zd = -" + posZ.ToString("N2") + " kN)")
-            Else
+            End If
+            If Math.Abs(_Z) > R(ii - 1).Z_Rd Then
                 _msgList.SetError(_DataElement.BRA.Marking + " : " + _msgText(11), 1135) 'Verankerungskraft zu groß!
                 des = False
             End If
