@@ -2,6 +2,7 @@ Option Explicit On
 ''' <summary>
 ''' Typed wrapper over CollectionBase. Only InternalForces objects get in through Add and Insert.
 ''' </summary>
+<Serializable>
 Public Class InternalForcesList
     Inherits CollectionBase
 
@@ -29,7 +30,7 @@ Public Class InternalForcesList
         End Try
     End Sub
 
-    Function Clone() As InternalForces
+    Function Clone() As InternalForcesList
         'Binär Serialisieren
         Dim ms As New IO.MemoryStream
         Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
@@ -37,7 +38,7 @@ Public Class InternalForcesList
         'Seek setzt den Lese/Schreib Kopf zurück
         ms.Seek(0, IO.SeekOrigin.Begin)
         'Das was wir serialisiert haben, deserialisieren
-        Clone = DirectCast(bf.Deserialize(ms), InternalForces)
+        Clone = DirectCast(bf.Deserialize(ms), InternalForcesList)
         ms.Close()
     End Function
 
@@ -46,6 +47,7 @@ End Class
 ''' <summary>
 ''' All values start at 0 and Comment starts empty, so an unfilled record reads as zero forces.
 ''' </summary>
+<Serializable>
 Public Class InternalForces
     Property Comment As String = String.Empty
     Property N As Double = 0.0
@@ -64,6 +66,7 @@ End Class
 ''' <summary>
 ''' Same typed wrapper as InternalForcesList, for Bearing objects.
 ''' </summary>
+<Serializable>
 Public Class BearingList
     Inherits CollectionBase
 
@@ -88,7 +91,7 @@ Public Class BearingList
         End Try
     End Sub
 
-    Function Clone() As Bearing
+    Function Clone() As BearingList
         'Binär Serialisieren
         Dim ms As New IO.MemoryStream
         Dim bf As New System.Runtime.Serialization.Formatters.Binary.BinaryFormatter
@@ -96,7 +99,7 @@ Public Class BearingList
         'Seek setzt den Lese/Schreib Kopf zurück
         ms.Seek(0, IO.SeekOrigin.Begin)
         'Das was wir serialisiert haben, deserialisieren
-        Clone = DirectCast(bf.Deserialize(ms), Bearing)
+        Clone = DirectCast(bf.Deserialize(ms), BearingList)
         ms.Close()
     End Function
 
@@ -106,6 +109,7 @@ End Class
 ''' The two lists are created once and cannot be replaced. Clear empties them in place, so anyone
 ''' holding a list sees the change.
 ''' </summary>
+<Serializable>
 Public Class Bearing
     ReadOnly Property LoadCase As New InternalForcesList
     ReadOnly Property LoadCombi As New InternalForcesList
