@@ -537,13 +537,15 @@ Partial Public Class frmInput
                 .Owner = Handle
             }
 
-        ' Only GeoCase 1 and 7 supply a height; every other case passes 0 to the wizard.
+        ' Every geometry case supplies the balustrade height h for the wizard.
         Dim BH As Double = 0.0
         Select Case GeoCase
             Case 1
                 BH = CType(_DataElement.GeoValue, GeoValueCase1).h / 100.0
             Case 7
                 BH = CType(_DataElement.GeoValue, GeoValueCase7).h / 100.0
+            Case Else
+                BH = CType(_DataElement.GeoValue, IGeoValue).h / 100.0
         End Select
 
         If _DataElement.Wind.CalculationWind1991 IsNot Nothing Then _
@@ -594,8 +596,7 @@ Partial Public Class frmInput
                 Dim Buc = Math.Max(Mbuc, Md2)
 
                 ' Wkres is scaled by Buc and divided by BH * Md. Continuing the example with BH =
-                ' 1: Wd = Wkres * 0.5 / 2.5 = 0.2 * Wkres. BH stays 0 for GeoCases other than 1
-                ' and 7, which makes the quotient infinite or NaN.
+                ' 1: Wd = Wkres * 0.5 / 2.5 = 0.2 * Wkres.
                 neWd.Value = (w.Wkres * Buc / (BH * Md)).ToString("N3")
             Else
                 neWd.Value = w.CalculatedWd
