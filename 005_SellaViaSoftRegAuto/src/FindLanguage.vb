@@ -33,8 +33,8 @@ Public Class FindLanguage
 
   ''' <summary>
   ''' Walks all subfolders depth-first with an explicit stack. The match tests the folder's own
-  ''' name, so "...\de-DE" yields "de-DE" and "...\es" yields "es". A folder that cannot be read
-  ''' throws out of the constructor.
+  ''' name, so "...\de-DE" yields "de-DE" and "...\es" yields "es"; a name that is no culture, such
+  ''' as "win-x64", yields nothing. A folder that cannot be read throws out of the constructor.
   ''' </summary>
   Private Function GetAllFiles(path As String) As List(Of String)
 
@@ -51,7 +51,7 @@ Public Class FindLanguage
       For Each d As String In Directory.GetDirectories(dir)
 
         Dim name As String = IO.Path.GetFileName(d)
-        If name.Contains("-") Or name = "ru" Or name = "es" Then
+        If (name.Contains("-") Or name = "ru" Or name = "es") AndAlso Globalization.CultureInfo.GetCultures(Globalization.CultureTypes.AllCultures).Any(Function(c) c.Name = name) Then
 
           result.Add(d.Substring(d.LastIndexOf("\") + 1))
 

@@ -26,7 +26,7 @@ namespace SellaVia.SoftReg.Auto.Class
         foreach (var subdir in Directory.GetDirectories(next))
         {
           var name = Path.GetFileName(subdir);
-          if (name.Contains("-") || name == "ru" || name == "es")
+          if ((name.Contains("-") || name == "ru" || name == "es") && System.Globalization.CultureInfo.GetCultures(System.Globalization.CultureTypes.AllCultures).Any(c => c.Name == name))
           {
             SubFolders.Add(subdir.Substring(subdir.LastIndexOf(@"\") + 1));
           }
