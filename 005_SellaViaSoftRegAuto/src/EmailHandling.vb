@@ -97,9 +97,11 @@ Public Class EmailHandling
         .Start()
         Return True
       End With
+    Catch ex As ComponentModel.Win32Exception
+      ' No application for mailto: the caller shows the no-client message.
+      Throw
     Catch ex As Exception
-      ' Any start failure, including a missing mail client, is reported as False instead of
-      ' being thrown.
+      ' Any other start failure is reported as False instead of being thrown.
       Return False
     End Try
 
