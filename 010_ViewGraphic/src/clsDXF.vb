@@ -32,7 +32,7 @@ Public Class clsDXF
 
   '---------------------------------------
   'Größenangaben
-  Private DXF_BemassHohe As Single        'Texthöhe der Bemaßungstexte
+  Public DXF_BemassHohe As Single         'Texthöhe der Bemaßungstexte
   Private DXF_LayerName As String         'Layer für die Bemaßung
 
   '---------------------------------------------------------------------------------------------
@@ -135,8 +135,10 @@ Public Class clsDXF
   'Prozedur die benötigten Layer in den DATA-Bereich des DXF-Files einschreibt.
   '--------------------------------------------------------------------------------------------
   Sub DXF_Layer(ByVal NewLayer As String)
+    DXF_LayerName = NewLayer
     ' The "0" before SECTION was left by DXF_Limiten. The table declares a count of 2 in group 70
-    ' and holds layer 0 and NewLayer, both colour 7 with linetype CONTINUOUS.
+    ' and holds layer 0 and NewLayer, both colour 7 with linetype CONTINUOUS. NewLayer also takes
+    ' the dimension lines of DXF_Maßlinie.
     PrintLine(m_FileNum, "SECTION")
     PrintLine(m_FileNum, "2")
     PrintLine(m_FileNum, "TABLES")
