@@ -511,7 +511,6 @@ Public Class vp_Viewport
     Public Sub SetPictureControls(ByVal VPCover As PictureBox, Optional ByVal VPUnderCover As Bitmap = Nothing)
         Me.m_Cover = VPCover
         Me.m_UnderCover = VPUnderCover
-        AddHandler Me.m_Cover.KeyDown, New KeyEventHandler(AddressOf Me.m_Cover_KeyDown)
     End Sub
 
     Public Sub Escape()
@@ -911,7 +910,7 @@ Public Class vp_Viewport
 
     Private Sub m_Cover_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles m_Cover.Paint
         Dim rect As Rectangle = New Rectangle(0, 0, m_Cover.Width, m_Cover.Height)
-        e.Graphics.DrawImage(m_UnderCover, 0, 0, rect, GraphicsUnit.Pixel)
+        If m_UnderCover IsNot Nothing Then e.Graphics.DrawImage(m_UnderCover, 0, 0, rect, GraphicsUnit.Pixel)
     End Sub
 
     Private Sub m_Cover_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles m_Cover.Resize
@@ -921,12 +920,12 @@ Public Class vp_Viewport
         Else
             m_Width = m_Cover.Width
             m_Height = m_Cover.Height
-            ' Keeps the current scale while zoomed. For the extent in m_Min/m_Max and m_Margin,
+            ' Keeps the current scale while zoomed. For the current view's extent and margin,
             ' the axis with the larger ratio gives back m_GlobalScale exactly in SetScale. The
             ' other axis gives a larger value, which the minimum in SetScale drops. The base then
             ' keeps mM0_graf, the screen center, in place. This branch calls neither SetScale nor
             ' Change.
-            m_ZoomValue = Math.Max(Me.m_GlobalScale * (Me.m_Max.X - Me.m_Min.X) / (Me.m_Width - (2.0F * Me.m_Margin.X)), Me.m_GlobalScale * (Me.m_Max.Y - Me.m_Min.Y) / (Me.m_Height - (2.0F * Me.m_Margin.Y)))
+            m_ZoomValue = Math.Max(Me.m_GlobalScale * (Me._CurrentView.Max.X - Me._CurrentView.Min.X) / (Me.m_Width - (2.0F * Me._CurrentView.Margin.X)), Me.m_GlobalScale * (Me._CurrentView.Max.Y - Me._CurrentView.Min.Y) / (Me.m_Height - (2.0F * Me._CurrentView.Margin.Y)))
             Me.m_Base.X = CSng((Me.mM0_graf.X - ((Me.m_Width / 2.0#) * Me.m_ZoomValue)))
             Me.m_Base.Y = CSng((Me.mM0_graf.Y - ((Me.m_Height / 2.0#) * Me.m_ZoomValue)))
         End If
