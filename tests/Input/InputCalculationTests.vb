@@ -143,6 +143,24 @@ Public Class InputCalculationTests
         Next
         ADFormularParser.Obj.Formular = ff
         Assert.Equal(ADFormularParser.Obj.Result, b.LoadCombi(0).Vz, 9)
+        ' a copy of the bearings holds the same forces in records of its own
+        Dim copy As BearingList = s.Calculation.Bearing.Clone()
+        Assert.NotSame(b.LoadCombi(0), copy(0).LoadCombi(0))
+        Assert.Equal(b.LoadCombi(0).My, copy(0).LoadCombi(0).My)
+        Assert.Equal(b.LoadCase.Count, b.LoadCase.Clone().Count)
+    End Sub
+
+    <Fact>
+    Public Sub TensionAndAnchorageForceAboveTheResistances_AreReportedBesideAPressedCombination()
+        s.NewPosition(Data_Element.eNorm.DIN)
+        s.Enter("neL", 800)
+        ' the second handrail load pulls outwards, so one combination presses the fastening
+        s.Input.LocalData.LineLoads(1).Vq = -10
+        s.Calculate()
+        Dim ids = s.Calculation.msgList.Errors.Cast(Of MessageID).Select(Function(m) m.ID).ToList()
+        Assert.Contains(1120, ids)
+        Assert.Contains(1125, ids)  ' D above zul_FDRd
+        Assert.Contains(1135, ids)  ' |Z| above Z_Rd
     End Sub
 
     ''' <summary>

@@ -208,6 +208,25 @@ Public Class RegistrationTests
     End Sub
 
     <Fact>
+    Public Sub OnlineEmailRequestWithoutAMailClientShowsTheNoClientMessage()
+        Using dialogs As New ModalDialogs()
+            EmailHandling.SendEmailWithRequestForRegistration(NewUser(), New UserDataEx, "BRA", _softReg, False)
+            Assert.Contains(dialogs.Messages, Function(m) m.StartsWith(ModalDialogs.Text("CreatingEMailFailed")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LanguageFoldersAreCulturesOnly()
+        Dim folder = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(FindLanguage).Assembly.Location), "win-x64")
+        IO.Directory.CreateDirectory(folder)
+        Try
+            Assert.DoesNotContain(New FindLanguage().Result, Function(r) r.EndsWith("win-x64"))
+        Finally
+            IO.Directory.Delete(folder)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub OfflineEmailRequestBuildsTheMailtoText()
         Dim user = NewUser()
         Dim shown As String = Nothing

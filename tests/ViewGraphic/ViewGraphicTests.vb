@@ -10,9 +10,20 @@ Imports Xunit
 ''' </summary>
 Public Class ViewGraphicTests
 
+    ''' <summary>A picture box that a test can press a key on or paint.</summary>
+    Private Class CoverBox
+        Inherits PictureBox
+        Public Sub Press(key As Keys)
+            OnKeyDown(New KeyEventArgs(key))
+        End Sub
+        Public Sub PaintOn(g As Graphics)
+            OnPaint(New PaintEventArgs(g, ClientRectangle))
+        End Sub
+    End Class
+
     Private Class Sketch
         Public ReadOnly Picture As New vp_Picture(New vp_Viewport)
-        Public ReadOnly Box As New PictureBox With {.Size = New Size(400, 300)}
+        Public ReadOnly Box As New CoverBox With {.Size = New Size(400, 300)}
         Public ReadOnly Buffer As New Bitmap(400, 300)
         Public ReadOnly Line As vp_Line
         Public ReadOnly Rect As vp_RectangleP
@@ -95,6 +106,33 @@ Public Class ViewGraphicTests
         Dim fitted = s.Scale
         s.Picture.Viewport.ZoomPlus()
         Assert.Equal(fitted * 4 / 3, s.Scale, 6)
+        ' the keypad's plus key zooms by the same one step
+        s.Box.Press(Keys.Add)
+        Assert.Equal(fitted * 16 / 9, s.Scale, 6)
+    End Sub
+
+    <Fact>
+    Public Sub ResizedWhileZoomedInAnotherViewTheNextZoomStepKeepsItsScale()
+        Dim s As New Sketch
+        Dim vp = s.Picture.Viewport
+        vp.AddView(New MyPointF With {.X = 0, .Y = 0}, New MyPointF With {.X = 100, .Y = 100}, New MyPointF With {.X = 20, .Y = 20})
+        vp.SetView(1)
+        vp.ZoomAll()
+        vp.ZoomPlus()
+        Dim zoomed = s.Scale
+        s.Box.Size = New Size(500, 300)
+        vp.ZoomPlus()
+        Assert.Equal(zoomed * 4 / 3, s.Scale, 6)
+    End Sub
+
+    <Fact>
+    Public Sub ABoxBoundWithoutItsBufferPaints()
+        Dim vp As New vp_Viewport
+        Dim box As New CoverBox With {.Size = New Size(40, 30)}
+        vp.SetPictureControls(box)
+        Using bmp As New Bitmap(40, 30), g = Graphics.FromImage(bmp)
+            box.PaintOn(g)
+        End Using
     End Sub
 
     Private Class ClickHandle
@@ -143,6 +181,26 @@ Public Class ViewGraphicTests
             Dim texts = Enumerable.Range(0, lines.Length - 1).Where(Function(i) lines(i) = "1").Select(Function(i) lines(i + 1)).ToList()
             Assert.Contains("Balkon", texts)
             Assert.Contains("1000", texts)
+        Finally
+            IO.File.Delete(file)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DxfDimensionLineIsWrittenOnTheFilesLayer()
+        Dim file = IO.Path.GetTempFileName()
+        Try
+            With clsDXF.Obj
+                Assert.True(.DXF_Start(file, 1))
+                .DXF_Limiten(0, 0, 100, 100)
+                .DXF_Layer("BRA")
+                .DXF_Maßlinie(1, 0, 0, 1000, 0, "1000")
+                .DXF_Close()
+            End With
+            Dim lines = IO.File.ReadAllLines(file).Select(Function(l) l.Trim()).ToArray()
+            Dim layers = Enumerable.Range(1, lines.Length - 3).Where(Function(i) lines(i - 1) = "0" AndAlso (lines(i) = "LINE" OrElse lines(i) = "TEXT")).Select(Function(i) lines(i + 2)).ToList()
+            Assert.Equal(6, layers.Count)
+            Assert.All(layers, Sub(l) Assert.Equal("BRA", l))
         Finally
             IO.File.Delete(file)
         End Try
